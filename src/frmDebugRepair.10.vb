@@ -114,6 +114,9 @@ Namespace Repair
                 m_UnitComponentChanged = ""
                 ReplaceInfo = New DeAssembly.ReplaceInfo
                 AssembledPartDT = New DataTable
+                PartDT = New DataTable
+                frmDR_clsTraceComponent = New DeAssembly.clsTraceComponent
+                m_RepairSettingCols = New clsMacroRepairCollection
                 '... Repair Add Failure Look Up Filters.
                 m_FILTER_RA_LOOKUP = ""
                 m_FILTER_RA_LOOKUP_STTYID = ""

@@ -1,7 +1,7 @@
 Option Explicit On
 
-Imports GaldeNia
-Imports GaldeNia.ConfigurationMgr
+Imports FlexFlow
+Imports FlexFlow.ConfigurationMgr
 Imports FFSystem
 
 Imports System.Windows.Forms
@@ -403,7 +403,7 @@ Partial Public Class frmDebugRepair
 
     End Sub
 
-    Private Sub PopulateDebugInfor(Optional ByVal MeasureFail As GaldeNia.MeasurementDetail = Nothing, Optional ByVal DefectInfor As GaldeNia.DebugInfo = Nothing, Optional ByVal NewFailure As String = "")
+    Private Sub PopulateDebugInfor(Optional ByVal MeasureFail As FlexFlow.MeasurementDetail = Nothing, Optional ByVal DefectInfor As FlexFlow.DebugInfo = Nothing, Optional ByVal NewFailure As String = "")
         Dim oNewItem As ListViewItem
         Try
             oNewItem = New ListViewItem
@@ -439,7 +439,7 @@ Partial Public Class frmDebugRepair
         End Try
     End Sub
 
-    Private Sub ShowRepairHistory(ByVal oTestInfor As GaldeNia.TestDisplayInfo)
+    Private Sub ShowRepairHistory(ByVal oTestInfor As FlexFlow.TestDisplayInfo)
         Dim shIndex As Integer
         Dim strFailCode As String
         Try

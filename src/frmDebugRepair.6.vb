@@ -327,7 +327,7 @@ Label1:
                     If m_RepairFilterLookUp_Part = "TRUE" Then
                         iPartID = Unit.Part.ID
                     End If
-                    If m_FilterLookUp_PartFamily = "TRUE" Then
+                    If m_RepairFilterLookUp_PartFamily = "TRUE" Then
                         iPartFamilyID = Unit.Part.PartFamily.ID
                     End If
                     StrucFailure = TestMgr.GetFailureStructure(iPartID, iPartFamilyID, iStationTypeID)

@@ -259,10 +259,7 @@ Partial Public Class frmDebugRepair
         End Try
     End Sub
 
-    ''' <summary>
-    ''' This method has no Handles clause, so it runs only if attached with AddHandler.
-    ''' </summary>
-    Private Sub lvwRepairHisory_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
+    Private Sub lvwRepairHisory_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lvwRepairHisory.ColumnClick
         Try
             Select Case e.Column
                 Case 0, 1, 2, 3, 4, 5, 6, 7, 8, 9

@@ -23,7 +23,7 @@ Partial Public Class frmDebugRepair
     ''' Shared, so assigning this from one instance changes the error form that all other instances
     ''' see.
     ''' </summary>
-    Private Shared m_oErrForm As FlexFlow.ffInterfaces.IFFErrorMessageForm
+    Private Shared m_oErrForm As FlexFlow.ffInterfaces.IFFErrorMessageForm = ErrorMessage_Form.ErrorMessageFormLoader.GetErrorMessageForm()
     Private m_SelectedTest As FlexFlow.TestDisplayInfo
     Private m_SelectedFailure As FlexFlow.MeasurementDetail
     Private m_Part As FlexFlow.Part
@@ -117,7 +117,7 @@ Partial Public Class frmDebugRepair
     ''' <summary>
     ''' Same untyped storage as RefDesArr.
     ''' </summary>
-    Private PartArr As System.Collections.ArrayList
+    Private PartArr As New System.Collections.ArrayList
     Private m_AlternatePart As String
     Private m_UnitComponentChanged As String
     Private ReplaceInfo As DeAssembly.ReplaceInfo

@@ -103,6 +103,7 @@ Public Class frmMacroRepair
         LoadRepairAction()
         LoadDefect()
         LoadLocation()
+        InsertLocationCb()
         chkFileExist()
         LoadMacroListView()
         ' With no records the form starts in AddNew, so the first save adds rather than edits.
