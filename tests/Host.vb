@@ -1,0 +1,88 @@
+Imports System.IO
+Imports FlexFlow
+
+''' <summary>
+''' Does the client's part for the tests: opens a copy of the sample data, starts a screen for a
+''' unit as the host example does, answers modal dialogs and collects the errors shown.
+''' </summary>
+Public Class Host
+    Implements IDisposable
+
+    Public ReadOnly DataFile As String = Path.GetTempFileName()
+    Private ReadOnly m_Errors As New StringWriter
+    Private ReadOnly m_OldError As TextWriter = Console.Error
+
+    ''' <summary>Opens a copy of the sample data, changed by edit, as the operator at "Repair 1".</summary>
+    Public Sub New(Optional ByVal user As String = "tech1", Optional ByVal edit As Action(Of XDocument) = Nothing)
+        Dim doc As XDocument = XDocument.Load(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ShopFloor.xml"))
+        If edit IsNot Nothing Then edit(doc)
+        doc.Save(DataFile)
+        Directory.SetCurrentDirectory(AppDomain.CurrentDomain.BaseDirectory)
+        ' The screens read flexflow.cfg beside the program that runs them, here the test host.
+        Dim config As String = Path.Combine(Application.StartupPath, "flexflow.cfg")
+        If Not File.Exists(config) Then File.Copy("flexflow.cfg", config)
+        File.Delete("MacroRepairSetting.xml")
+        FlexFlowMgr.Open(DataFile, user, "Repair 1")
+        Console.SetError(m_Errors)
+    End Sub
+
+    ''' <summary>Sets a setting of the debug/repair task in the data.</summary>
+    Public Shared Function Setting(ByVal name As String, ByVal value As String) As Action(Of XDocument)
+        Return Sub(doc) doc.Root.Elements("Task").First().Elements("Setting").First(Function(s) s.Attribute("name").Value = name).SetAttributeValue("value", value)
+    End Function
+
+    ''' <summary>Everything the error form has shown so far.</summary>
+    Public ReadOnly Property Errors As String
+        Get
+            Return m_Errors.ToString()
+        End Get
+    End Property
+
+    ''' <summary>The data file as the screens left it.</summary>
+    Public Function Saved() As XDocument
+        Return XDocument.Load(DataFile)
+    End Function
+
+    ''' <summary>Hands the screen its unit and task, shows it and calls ShowSubForm, as the client does.</summary>
+    Public Function Start(Of T As BaseForm.frmSubformBase)(ByVal form As T, ByVal serial As String, ByVal task As String) As T
+        If serial IsNot Nothing Then form.Unit = UnitMgr.GetUnit(serial, "ANY", "")
+        form.Task = FlexFlowMgr.GetTask(task)
+        form.Show()
+        form.ShowSubForm()
+        Return form
+    End Function
+
+    ''' <summary>A control of a form found by name, also controls of the client's base form.</summary>
+    Public Shared Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
+        Return CType(parent.Controls.Find(name, True).First(), T)
+    End Function
+
+    ''' <summary>
+    ''' Runs answer on the first open form of type TForm (a message box when TForm is Form) once
+    ''' the next modal dialog is up.
+    ''' </summary>
+    Public Shared Sub Answer(Of TForm As Form)(ByVal answer As Action(Of TForm))
+        Dim timer As New Timer With {.Interval = 50}
+        Dim before As Form() = Application.OpenForms.Cast(Of Form)().ToArray()
+        AddHandler timer.Tick, Sub()
+                                   Dim dialog As TForm = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso Not before.Contains(f)).OfType(Of TForm)().FirstOrDefault()
+                                   If dialog Is Nothing Then Return
+                                   timer.Stop()
+                                   answer(dialog)
+                               End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>Answers the next message box with OK (or Yes).</summary>
+    Public Shared Sub Confirm(Optional ByVal result As DialogResult = DialogResult.OK)
+        Answer(Of Form)(Sub(box) box.DialogResult = result)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            f.Dispose()
+        Next
+        Console.SetError(m_OldError)
+        File.Delete(DataFile)
+    End Sub
+End Class
