@@ -20,7 +20,7 @@ Public Class Host
         Directory.SetCurrentDirectory(AppDomain.CurrentDomain.BaseDirectory)
         ' The screens read flexflow.cfg beside the program that runs them, here the test host.
         Dim config As String = Path.Combine(Application.StartupPath, "flexflow.cfg")
-        If Not File.Exists(config) Then File.Copy("flexflow.cfg", config)
+        If Not File.Exists(config) Then File.Copy("flexflow.cfg", config, True)
         File.Delete("MacroRepairSetting.xml")
         FlexFlowMgr.Open(DataFile, user, "Repair 1")
         Console.SetError(m_Errors)
