@@ -12,7 +12,7 @@ Namespace BaseForm
 
         Protected WithEvents pnlButton As New Panel With {.Name = "pnlButton", .Dock = DockStyle.Bottom, .Height = 24}
         Protected WithEvents cmdReset As New Button With {.Name = "cmdReset", .Text = "Reset", .Dock = DockStyle.Right, .Width = 104}
-        Protected WithEvents lblHeader As New Label With {.Name = "lblHeader", .Dock = DockStyle.Top, .Height = 16}
+        Protected WithEvents lblHeader As New Label With {.Name = "lblHeader", .Dock = DockStyle.Top, .AutoSize = True}
         Protected pnlNextOutGoingUnitState As New Panel With {.Name = "pnlNextOutGoingUnitState", .Visible = False, .Size = New Size(400, 120)}
         Protected pnlNextOutGoingMaterialUnitStatus As New Panel With {.Name = "pnlNextOutGoingMaterialUnitStatus", .Visible = False}
         Protected cboUnitOutputStatus As New ComboBox With {.Name = "cboUnitOutputStatus", .DropDownStyle = ComboBoxStyle.DropDownList, .Location = New Point(16, 40), .Width = 240}
