@@ -37,7 +37,7 @@ Namespace ErrorMessage_Form
         End Sub
 
         Public Sub RaiseError(ByVal ex As Exception, Optional ByVal p1 As String = "", Optional ByVal p2 As String = "") Implements FlexFlow.ffInterfaces.IFFErrorMessageForm.RaiseError
-            RaiseError(ex.Message, p1, p2) : If Environment.GetEnvironmentVariable("FF_TRACE") <> "" Then Console.Error.WriteLine(ex.ToString())
+            RaiseError(ex.Message, p1, p2)
         End Sub
 
         Private Sub Report(ByVal text As String)
