@@ -371,6 +371,7 @@ Public Class frmMacroRepair
             txtShortcutkey.Text = ""
             cboPart.Items.Clear()
             cboDefectLoc.Items.Clear()
+            InsertLocationCb()
             txtPartDesc.Text = ""
             cboPart.Text = ""
             cboDefectLoc.Text = ""
@@ -961,9 +962,9 @@ Public Class frmMacroRepair
                 'EDIT MODE
                 For Each Macro As clsMacroRepair In m_RepairSettingCols
                     ' When editing, i counts positions from 1 in enumeration order so the entry
-                    ' being edited is skipped. This relies on that order matching Position. The
-                    ' name comparison here is case-sensitive.
-                    If Macro.MacroName = txtMacroName.Text And m_RepairPosition <> i Then
+                    ' being edited is skipped. This relies on that order matching Position. Names
+                    ' are compared ignoring case, as when adding (they are the collection's keys).
+                    If UCase(Macro.MacroName) = UCase(txtMacroName.Text) And m_RepairPosition <> i Then
                         m_oErrForm.RaiseError(1000202, "", "")
                         isValid = False
                         Exit For
@@ -1033,7 +1034,7 @@ Public Class frmMacroRepair
     Private Sub lvwOverview_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvwOverview.DoubleClick
         Dim myMacroRepair As New clsMacroRepair
         Try
-            ' Reset also empties the part and location lists, not just the text fields.
+            ' Reset also empties the part list and refills the location list, not just the text fields.
             Reset()
             myMacroRepair = CType(lvwOverview.SelectedItems(0).Tag, clsMacroRepair)
             txtDefect.Text = ""
