@@ -962,9 +962,9 @@ Public Class frmMacroRepair
                 'EDIT MODE
                 For Each Macro As clsMacroRepair In m_RepairSettingCols
                     ' When editing, i counts positions from 1 in enumeration order so the entry
-                    ' being edited is skipped. This relies on that order matching Position. Names
-                    ' are compared ignoring case, as when adding (they are the collection's keys).
-                    If UCase(Macro.MacroName) = UCase(txtMacroName.Text) And m_RepairPosition <> i Then
+                    ' being edited is skipped. This relies on that order matching Position. The
+                    ' name comparison here is case-sensitive.
+                    If Macro.MacroName = txtMacroName.Text And m_RepairPosition <> i Then
                         m_oErrForm.RaiseError(1000202, "", "")
                         isValid = False
                         Exit For

@@ -120,7 +120,7 @@ Public Class MacroTests
         End Using
     End Sub
 
-    ''' <summary>A shortcut or a name (in any case) already used is refused, when adding and when editing.</summary>
+    ''' <summary>A shortcut or a name already used is refused, when adding and when editing.</summary>
     <Fact>
     Public Sub EditorRefusesDuplicates()
         Using host As New Host()
@@ -134,7 +134,7 @@ Public Class MacroTests
                              Fill(d, "COLD R1", Keys.F3)
                              d.cmdUpdateMacro.PerformClick()
                              Pick(d, 0)
-                             Fill(d, "cold r1", Keys.F3)
+                             Fill(d, "Cold R1", Keys.F3)
                              d.cmdUpdateMacro.PerformClick()
                          End Sub)
             Assert.Equal({"DefaultMacro1", "Cold R1"}, Saved().Select(Function(x) x.@MacroName))

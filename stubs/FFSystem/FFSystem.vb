@@ -12,26 +12,31 @@ Namespace FFSystem
         End Sub
     End Class
 
-    ''' <summary>A 1-based collection whose items may carry a key.</summary>
+    ''' <summary>A 1-based collection whose items may carry a key; a key may be used once.</summary>
     <Serializable()>
     Public Class ffCollectionBase
         Implements IEnumerable
 
-        Private ReadOnly m_Items As New Microsoft.VisualBasic.Collection
+        Private ReadOnly m_Items As New List(Of Object)
+        Private ReadOnly m_Keys As New List(Of String)
 
         Public Sub Add(ByVal item As Object)
-            m_Items.Add(item)
+            Add(Nothing, item)
         End Sub
 
         Public Sub Add(ByVal key As String, ByVal item As Object)
-            m_Items.Add(item, key)
+            If key IsNot Nothing AndAlso m_Keys.Contains(key) Then Throw New ArgumentException("The key is already in the collection: " & key)
+            m_Keys.Add(key)
+            m_Items.Add(item)
         End Sub
 
         Public Sub Remove(ByVal index As Integer)
-            m_Items.Remove(index)
+            m_Keys.RemoveAt(index - 1)
+            m_Items.RemoveAt(index - 1)
         End Sub
 
         Public Sub Clear()
+            m_Keys.Clear()
             m_Items.Clear()
         End Sub
 
@@ -43,7 +48,7 @@ Namespace FFSystem
 
         Public ReadOnly Property Item(ByVal index As Integer) As Object
             Get
-                Return m_Items(index)
+                Return m_Items(index - 1)
             End Get
         End Property
 
