@@ -32,12 +32,13 @@ Partial Public Class frmDebugRepair
         Dim strMsg As String
 
         Try
-            ClickCmdScrap = True
-            ' Without scrap access the method returns, with ClickCmdScrap already set.
             If Not CheckAccess("Station", "Repair", "Scrap") Then Exit Sub
             If Not Unit Is Nothing Then
                 strMsg = MsgBox(ConfigurationMgr.GetMessageFromCode(1000008), MsgBoxStyle.OkCancel, "Warning")
                 If strMsg = vbOK Then
+                    ' Set only once scrap is confirmed, so a refused or cancelled scrap leaves a
+                    ' later Complete on the repair path of btnUnitOutputOK.
+                    ClickCmdScrap = True
                     UnitMgr.ChangeUnitStatus(Unit, "SCRAP", "", "")
                     ' The SCRAP status is set before the next state is looked up, and
                     ' GetNextOutgoingUnitState may be called up to three times in this chain.
@@ -55,8 +56,8 @@ Partial Public Class frmDebugRepair
                         lblDisRepairCount.Visible = False
                         Exit Sub
                     End If
-                    ' The flag is cleared only on the path that reaches the state change. Every
-                    ' earlier exit leaves it True.
+                    ' The flag is cleared only on the path that reaches the state change. The
+                    ' exits above leave it True.
                     ClickCmdScrap = False
                     UnitMgr.ChangeUnitState(Unit, ConfirmNextOutGoingUnitState)
                     ' The commit runs only after both the SCRAP status and the outgoing state have

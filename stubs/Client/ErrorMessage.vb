@@ -42,6 +42,8 @@ Namespace ErrorMessage_Form
 
         Private Sub Report(ByVal text As String)
             Console.Error.WriteLine("ERROR " & text)
+            ' Screens keep this form in a Shared field; once a host has disposed it, errors are only written.
+            If IsDisposed Then Return
             txtMessage.Text = text
             Show()
             BringToFront()

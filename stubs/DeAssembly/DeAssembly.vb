@@ -41,19 +41,24 @@ Namespace DeAssembly
         Friend WithEvents lvwComponents As New ListView With {.Name = "lvwComponents", .Dock = DockStyle.Fill, .View = View.Details, .FullRowSelect = True}
 
         Public Sub New()
-            Dim unit As FlexFlow.Unit = CType(FlexFlow.UtilityMgr.GetCustomData("OBJUNIT"), FlexFlow.Unit)
-            Text = "Deassembly " & unit.SerialNumber
             lvwComponents.Columns.Add("Part", 160)
             lvwComponents.Columns.Add("Description", 220)
             lvwComponents.Columns.Add("Locations", 200)
+            Controls.Add(lvwComponents)
+            Controls.Add(New Button With {.Text = "Close", .Dock = DockStyle.Bottom, .DialogResult = DialogResult.Cancel})
+        End Sub
+
+        ''' <summary>The caller hands the unit over after it creates the form, before the form opens.</summary>
+        Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+            MyBase.OnLoad(e)
+            Dim unit As FlexFlow.Unit = CType(FlexFlow.UtilityMgr.GetCustomData("OBJUNIT"), FlexFlow.Unit)
+            Text = "Deassembly " & unit.SerialNumber
             For Each ps As FlexFlow.ProductStructure In FlexFlow.PartMgr.GetAllProductStructure(unit.Part)
                 If ps.Part.ID <> unit.Part.ID Then
                     Dim locations As String = String.Join(" ", ps.Part.ReferenceDesignators().ConvertAll(Function(r) r.Location))
                     lvwComponents.Items.Add(New ListViewItem(New String() {ps.Part.ToString(), ps.Part.Description, locations}))
                 End If
             Next
-            Controls.Add(lvwComponents)
-            Controls.Add(New Button With {.Text = "Close", .Dock = DockStyle.Bottom, .DialogResult = DialogResult.Cancel})
         End Sub
     End Class
 
