@@ -31,10 +31,16 @@ Public Class Host
         Return Sub(doc) doc.Root.Elements("Task").First().Elements("Setting").First(Function(s) s.Attribute("name").Value = name).SetAttributeValue("value", value)
     End Function
 
-    ''' <summary>Everything the error form has shown so far.</summary>
+    ''' <summary>The errors the error form has shown so far, one a line.</summary>
+    Public ReadOnly Property ErrorLines As String()
+        Get
+            Return m_Errors.ToString().Split({vbCrLf, vbLf}, StringSplitOptions.None).Where(Function(l) l.StartsWith("ERROR")).ToArray()
+        End Get
+    End Property
+
     Public ReadOnly Property Errors As String
         Get
-            Return m_Errors.ToString()
+            Return String.Join(vbLf, ErrorLines)
         End Get
     End Property
 

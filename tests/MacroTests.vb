@@ -8,10 +8,6 @@ Public Class MacroTests
         control.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {e})
     End Sub
 
-    Private Shared Function Lines(ByVal host As Host) As String()
-        Return host.Errors.Split({vbCrLf, vbLf}, StringSplitOptions.None).Where(Function(l) l.StartsWith("ERROR")).ToArray()
-    End Function
-
     <Fact>
     Public Sub ShortcutFillsDefectPanel()
         Using host As New Host()
@@ -28,7 +24,7 @@ Public Class MacroTests
             form.lvwTestDetail.Items(0).Checked = True
             form.cmdDebug.PerformClick()
             Raise(form, "OnKeyDown", New KeyEventArgs(Keys.F2))
-            Assert.Empty(Lines(host))
+            Assert.Empty(host.ErrorLines)
             Assert.Equal({"D-COLD", "RA-RESOLDER", "resolder R1", "R1"},
                          {form.txtDefect.Text, form.txtRepairAction.Text, form.txtDefectRemark.Text, form.cboDefectLoc.Text})
         End Using
@@ -103,7 +99,7 @@ Public Class MacroTests
                              Assert.Equal({"DefaultMacro1"}, Saved().Select(Function(x) x.@MacroName))
                              Assert.Equal({"DefaultMacro1"}, Overview(d))
                          End Sub)
-            Assert.Equal({"ERROR Macro added.", "ERROR Macro saved.", "ERROR Macro deleted."}, Lines(host))
+            Assert.Equal({"ERROR Macro added.", "ERROR Macro saved.", "ERROR Macro deleted."}, host.ErrorLines)
         End Using
     End Sub
 
@@ -139,7 +135,7 @@ Public Class MacroTests
                          End Sub)
             Assert.Equal({"DefaultMacro1", "Cold R1"}, Saved().Select(Function(x) x.@MacroName))
             Assert.Equal({"ERROR Macro added.", "ERROR 1000201: This shortcut is already used by another macro.",
-                          "ERROR 1000202: This macro name is already used.", "ERROR 1000202: This macro name is already used."}, Lines(host))
+                          "ERROR 1000202: This macro name is already used.", "ERROR 1000202: This macro name is already used."}, host.ErrorLines)
         End Using
     End Sub
 End Class

@@ -1,10 +1,6 @@
 ''' <summary>Jobs 17 and 18: the MRB record and releasing or scrapping a held unit.</summary>
 Public Class MrbStagingTests
 
-    Private Shared Function Lines(ByVal host As Host) As String()
-        Return host.Errors.Split({vbCrLf, vbLf}, StringSplitOptions.None).Where(Function(l) l.StartsWith("ERROR")).ToArray()
-    End Function
-
     <Fact>
     Public Sub MrbRecordIsSaved()
         Using host As New Host()
@@ -16,7 +12,7 @@ Public Class MrbStagingTests
             form.txtLot.Text = "LOT7"
             form.cboStatus.SelectedIndex = 1
             form.cmdSave.PerformClick()
-            Assert.Empty(Lines(host))
+            Assert.Empty(host.ErrorLines)
             Dim mrb = host.Saved().Root.Elements("MRB").Single()
             Assert.Equal({"1", "SN9001", "2", "LOT7", "1"}, {mrb.@part, mrb.@serial, mrb.@status, mrb.@lot, mrb.@employee})
             Assert.Equal({"", "", "", "", ""}, {form.txtPart.Text, form.txtRevision.Text, form.txtSN.Text, form.txtLot.Text, form.cboStatus.Text})
@@ -35,7 +31,7 @@ Public Class MrbStagingTests
             form.txtRevision.Text = ""
             form.cboStatus.SelectedIndex = -1
             form.cmdSave.PerformClick()
-            Assert.Equal({"ERROR 1000044: Unknown part PCBA-100.", "ERROR 1000067: Choose a status."}, Lines(host))
+            Assert.Equal({"ERROR 1000044: Unknown part PCBA-100.", "ERROR 1000067: Choose a status."}, host.ErrorLines)
             Assert.Empty(host.Saved().Root.Elements("MRB"))
             Assert.Equal("PCBA-100", form.txtPart.Text)
             form.cboStatus.SelectedIndex = 2
@@ -56,7 +52,7 @@ Public Class MrbStagingTests
             form.txtComments.Text = "Parts fitted"
             form.cboOutgoingUnitState.SelectedIndex = 0
             form.btnComplete.PerformClick()
-            Assert.Empty(Lines(host))
+            Assert.Empty(host.ErrorLines)
             Assert.True(form.IsDisposed)
             Dim saved = host.Saved().Root
             Dim unit = saved.Elements("Unit").Single(Function(u) u.@serial = "SN1003")
@@ -81,7 +77,7 @@ Public Class MrbStagingTests
             form.cboOutgoingUnitState.SelectedIndex = -1
             form.btnComplete.PerformClick()
             Assert.Equal({"ERROR 1000129: Choose a reason (SN1003).", "ERROR 1000133: Choose a reason from the list (SN1003).",
-                          "ERROR 1000132: Choose the outgoing unit state (SN1003)."}, Lines(host))
+                          "ERROR 1000132: Choose the outgoing unit state (SN1003)."}, host.ErrorLines)
             Assert.Equal("3", host.Saved().Root.Elements("Unit").Single(Function(u) u.@serial = "SN1003").@status)
             form.btnBack.PerformClick()
             Assert.True(form.btnRelease.Visible AndAlso form.btnScrap.Visible AndAlso Not form.btnComplete.Visible)
