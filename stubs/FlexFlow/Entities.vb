@@ -2,6 +2,21 @@
 ' each built from a row of the data file.
 Namespace FlexFlow
 
+    ''' <summary>A row known by its id and description, which it shows as its text.</summary>
+    Public MustInherit Class DescribedRow
+        Public ReadOnly Property ID As Integer
+        Public ReadOnly Property Description As String
+
+        Friend Sub New(ByVal e As XElement)
+            ID = Int(e, "id")
+            Description = Str(e, "description")
+        End Sub
+
+        Public Overrides Function ToString() As String
+            Return Description
+        End Function
+    End Class
+
     Public Class Unit
         Public ReadOnly Property ID As Integer
         Public ReadOnly Property SerialNumber As String
@@ -23,12 +38,10 @@ Namespace FlexFlow
     End Class
 
     Public Class PartFamily
-        Public ReadOnly Property ID As Integer
-        Public ReadOnly Property Description As String
+        Inherits DescribedRow
 
         Friend Sub New(ByVal e As XElement)
-            ID = Int(e, "id")
-            Description = Str(e, "description")
+            MyBase.New(e)
         End Sub
     End Class
 
@@ -139,12 +152,10 @@ Namespace FlexFlow
     End Class
 
     Public Class StationType
-        Public ReadOnly Property ID As Integer
-        Public ReadOnly Property Description As String
+        Inherits DescribedRow
 
         Friend Sub New(ByVal e As XElement)
-            ID = Int(e, "id")
-            Description = Str(e, "description")
+            MyBase.New(e)
         End Sub
     End Class
 
@@ -275,17 +286,11 @@ Namespace FlexFlow
     End Class
 
     Public Class DefectType
-        Public ReadOnly Property ID As Integer
-        Public ReadOnly Property Description As String
+        Inherits DescribedRow
 
         Friend Sub New(ByVal e As XElement)
-            ID = Int(e, "id")
-            Description = Str(e, "description")
+            MyBase.New(e)
         End Sub
-
-        Public Overrides Function ToString() As String
-            Return Description
-        End Function
     End Class
 
     Public Class ReworkAction
@@ -351,41 +356,27 @@ Namespace FlexFlow
     End Class
 
     Public Class UnitState
-        Public ReadOnly Property ID As Integer
-        Public ReadOnly Property Description As String
+        Inherits DescribedRow
 
         Friend Sub New(ByVal e As XElement)
-            ID = Int(e, "id")
-            Description = Str(e, "description")
+            MyBase.New(e)
         End Sub
-
-        Public Overrides Function ToString() As String
-            Return Description
-        End Function
     End Class
 
     Public Class UnitStatus
-        Public ReadOnly Property ID As Integer
-        Public ReadOnly Property Description As String
+        Inherits DescribedRow
 
         Friend Sub New(ByVal e As XElement)
-            ID = Int(e, "id")
-            Description = Str(e, "description")
+            MyBase.New(e)
         End Sub
     End Class
 
     Public Class UnitStatusReason
-        Public ReadOnly Property ID As Integer
-        Public ReadOnly Property Description As String
+        Inherits DescribedRow
 
         Friend Sub New(ByVal e As XElement)
-            ID = Int(e, "id")
-            Description = Str(e, "description")
+            MyBase.New(e)
         End Sub
-
-        Public Overrides Function ToString() As String
-            Return Description
-        End Function
     End Class
 
     Public Class HistoryUnitStatus
@@ -402,17 +393,11 @@ Namespace FlexFlow
     End Class
 
     Public Class MRBStatus
-        Public ReadOnly Property ID As Integer
-        Public ReadOnly Property Description As String
+        Inherits DescribedRow
 
         Friend Sub New(ByVal e As XElement)
-            ID = Int(e, "id")
-            Description = Str(e, "description")
+            MyBase.New(e)
         End Sub
-
-        Public Overrides Function ToString() As String
-            Return Description
-        End Function
     End Class
 
     Public Class Vendor
