@@ -143,10 +143,10 @@ Namespace FlexFlow
     End Class
 
     Public NotInheritable Class TestMgr
-        ''' <summary>The unit's failed tests, latest first.</summary>
+        ''' <summary>The unit's failed tests in the order they ran, so the last one is the latest.</summary>
         Public Shared Function GetTestDisplayInfo(ByVal unit As Unit) As TestDisplayInfoCollection
             Dim result As New TestDisplayInfoCollection
-            For Each e As XElement In Rows("Test").Where(Function(t) Int(t, "unit") = unit.ID AndAlso Same(Str(t, "result"), "FAIL")).OrderByDescending(Function(t) Str(t, "start"))
+            For Each e As XElement In Rows("Test").Where(Function(t) Int(t, "unit") = unit.ID AndAlso Same(Str(t, "result"), "FAIL")).OrderBy(Function(t) Str(t, "start"))
                 result.Add(New TestDisplayInfo(e))
             Next
             Return result
