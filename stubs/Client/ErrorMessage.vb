@@ -42,6 +42,8 @@ Namespace ErrorMessage_Form
 
         Private Sub Report(ByVal text As String)
             Console.Error.WriteLine("ERROR " & text)
+            ' The client's window lasts the whole session; a host that disposed it gets the text only.
+            If IsDisposed Then Return
             txtMessage.Text = text
             Show()
             BringToFront()
