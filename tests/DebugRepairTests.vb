@@ -19,7 +19,7 @@ Public Class DebugRepairTests
     Public Sub Job1_RepairLimitRefusesUnitAtLimit()
         Using host As New Host()
             Dim form As Repair.frmDebugRepair = host.Start(New Repair.frmDebugRepair, "SN1004", "Debug Repair")
-            Assert.Equal("ERROR 1000079: The unit has reached its repair limit: Repair Count=3." & vbLf, host.Errors.Replace(vbCr, ""))
+            Assert.Equal({"ERROR 1000079: The unit has reached its repair limit: Repair Count=3."}, host.ErrorLines)
             Assert.True(form.IsDisposed OrElse Not form.Visible)
         End Using
         Using host As New Host(edit:=Host.Setting("REPAIRLIMIT", "4"))
@@ -227,7 +227,7 @@ Public Class DebugRepairTests
             Host.Confirm()
             Raise(form.lvwDefect, "OnDoubleClick")
             form.cmdComplete.PerformClick()
-            Assert.Equal("ERROR 1000068: Add at least one defect before completing." & vbLf, host.Errors.Replace(vbCr, ""))
+            Assert.Equal({"ERROR 1000068: Add at least one defect before completing."}, host.ErrorLines)
             Assert.Equal(4, host.Saved().Root.Elements("Repair").Count())
         End Using
     End Sub

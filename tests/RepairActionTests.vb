@@ -16,7 +16,7 @@ Public Class RepairActionTests
     ''' <summary>Starts the screen and opens the detail of the first test not yet repaired.</summary>
     Private Shared Function OpenTestDetail(ByVal host As Host, ByVal serial As String) As frmDebugRepair
         Dim form As frmDebugRepair = host.Start(New frmDebugRepair, serial, "Debug Repair")
-        form.lvwTestInfor.Items.Cast(Of ListViewItem)().First(Function(r) r.SubItems(3).Text = "No").Selected = True
+        form.lvwTestInfor.Items.Cast(Of ListViewItem)().First(Function(r) r.Text = "ICT 1" AndAlso r.SubItems(3).Text = "No").Selected = True
         Raise(form.lvwTestInfor, "OnClick", EventArgs.Empty)
         form.cmdFailDetail.PerformClick()
         Return form
