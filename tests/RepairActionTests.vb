@@ -13,7 +13,7 @@ Public Class RepairActionTests
         target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, New Object() {e})
     End Sub
 
-    ''' <summary>Starts the screen and opens the detail of the first test not yet repaired.</summary>
+    ''' <summary>Starts the screen and opens the detail of the ICT test not yet repaired.</summary>
     Private Shared Function OpenTestDetail(ByVal host As Host, ByVal serial As String) As frmDebugRepair
         Dim form As frmDebugRepair = host.Start(New frmDebugRepair, serial, "Debug Repair")
         form.lvwTestInfor.Items.Cast(Of ListViewItem)().First(Function(r) r.Text = "ICT 1" AndAlso r.SubItems(3).Text = "No").Selected = True
