@@ -11,6 +11,7 @@ Public Class Host
     Public ReadOnly DataFile As String = Path.GetTempFileName()
     Private ReadOnly m_Errors As New StringWriter
     Private ReadOnly m_OldError As TextWriter = Console.Error
+    Private Shared ReadOnly m_Timers As New List(Of Timer)
 
     ''' <summary>Opens a copy of the sample data, changed by edit, as the operator at "Repair 1".</summary>
     Public Sub New(Optional ByVal user As String = "tech1", Optional ByVal edit As Action(Of XDocument) = Nothing)
@@ -69,6 +70,7 @@ Public Class Host
     ''' </summary>
     Public Shared Sub Answer(Of TForm As Form)(ByVal answer As Action(Of TForm))
         Dim timer As New Timer With {.Interval = 50}
+        m_Timers.Add(timer)
         Dim before As Form() = Application.OpenForms.Cast(Of Form)().ToArray()
         AddHandler timer.Tick, Sub()
                                    Dim dialog As TForm = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso Not before.Contains(f)).OfType(Of TForm)().FirstOrDefault()
@@ -85,6 +87,9 @@ Public Class Host
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        ' A dialog that never came up must not be answered in a later test.
+        m_Timers.ForEach(Sub(t) t.Dispose())
+        m_Timers.Clear()
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
             f.Dispose()
         Next

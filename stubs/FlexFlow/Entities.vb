@@ -69,10 +69,8 @@ Namespace FlexFlow
         ''' <summary>The locations where this part is placed in a product structure.</summary>
         Public Function ReferenceDesignators() As RefDesignatorCollection
             Dim result As New RefDesignatorCollection
-            For Each bom As XElement In Rows("Bom").Where(Function(b) Int(b, "part") = ID)
-                For Each location As String In PartMgr.Locations(bom)
-                    result.Add(New RefDesignator With {.Location = location})
-                Next
+            For Each location As String In Rows("Bom").Where(Function(b) Int(b, "part") = ID).SelectMany(Function(b) PartMgr.Locations(b)).Distinct()
+                result.Add(New RefDesignator With {.Location = location})
             Next
             Return result
         End Function

@@ -71,6 +71,14 @@ Namespace FlexFlow
                 If Not nodes.TryGetValue(Int(e, "parent"), parent) Then parent = root
                 parent.Children.Add(nodes(Int(e, "id")))
             Next
+            ' A group whose members the filters all left out is left out too.
+            Dim groups As New HashSet(Of T)(nodes.Where(Function(n) Rows(table).Any(Function(r) Int(r, "parent") = n.Key)).Select(Function(n) n.Value))
+            Dim prune As Action(Of List(Of T)) = Nothing
+            prune = Sub(list)
+                        list.ForEach(Sub(n) prune(n.Children))
+                        list.RemoveAll(Function(n) groups.Contains(n) AndAlso n.Children.Count = 0)
+                    End Sub
+            prune(root.Children)
             Return root
         End Function
     End Module
