@@ -149,7 +149,7 @@ Public Class DebugRepairTests
         Using host As New Host()
             Dim form As Repair.frmDebugRepair = Detail(host, "SN1002", "2026-12-02 10:00:00")
             form.lvwOldDefect.Items(0).Selected = True
-            Raise(form.lvwOldDefect, "OnClick")
+            Host.Raise(form.lvwOldDefect, "OnClick")
             form.cmdDebug.PerformClick()
             Assert.Equal({"D-COLD", "R-10K", "R1"}, {form.txtDefect.Text, form.cboPart.Text, form.cboDefectLoc.Text})
             form.tvwRepairAction.SelectedNode = Leaf(form.tvwRepairAction, "RA-REFLOW")
@@ -180,7 +180,7 @@ Public Class DebugRepairTests
             AddDefect(form, "F-C1", "D-BROKEN", "RA-REPLACE", "C-100N")
             form.lvwDefect.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "F-R1").Selected = True
             Host.Confirm()
-            Raise(form.lvwDefect, "OnDoubleClick")
+            Host.Raise(form.lvwDefect, "OnDoubleClick")
             Assert.Equal({"F-C1"}, Rows(form.lvwDefect, 1))
             form.cmdComplete.PerformClick()
             Assert.Equal("", host.Errors)
@@ -225,7 +225,7 @@ Public Class DebugRepairTests
             AddDefect(form, "F-R1", "D-COLD", "RA-RESOLDER", "R-10K")
             form.lvwDefect.Items(0).Selected = True
             Host.Confirm()
-            Raise(form.lvwDefect, "OnDoubleClick")
+            Host.Raise(form.lvwDefect, "OnDoubleClick")
             form.cmdComplete.PerformClick()
             Assert.Equal({"ERROR 1000068: Add at least one defect before completing."}, host.ErrorLines)
             Assert.Equal(4, host.Saved().Root.Elements("Repair").Count())
@@ -243,7 +243,7 @@ Public Class DebugRepairTests
     Private Shared Sub SelectTest(ByVal form As Repair.frmDebugRepair, ByVal time As String)
         form.lvwTestInfor.SelectedItems.Clear()
         form.lvwTestInfor.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(2).Text = time).Selected = True
-        Raise(form.lvwTestInfor, "OnClick")
+        Host.Raise(form.lvwTestInfor, "OnClick")
     End Sub
 
     Private Shared Function DebugShown(ByVal setting As String, ByVal value As String, ByVal time As String) As Boolean
@@ -290,9 +290,4 @@ Public Class DebugRepairTests
     Private Shared Function Rows(ByVal list As ListView, ByVal columns As Integer) As String()
         Return list.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Take(columns).Select(Function(s) s.Text))).ToArray()
     End Function
-
-    ''' <summary>Raises a control's event (Click, DoubleClick) as a mouse click does.</summary>
-    Private Shared Sub Raise(ByVal c As Control, ByVal method As String)
-        GetType(Control).GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, New Object() {EventArgs.Empty})
-    End Sub
 End Class

@@ -59,6 +59,11 @@ Public Class Host
         Return form
     End Function
 
+    ''' <summary>Raises a control's event as a user's action does, through its protected On... method.</summary>
+    Public Shared Sub Raise(ByVal target As Control, ByVal method As String, Optional ByVal e As EventArgs = Nothing)
+        target.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, New Object() {If(e, EventArgs.Empty)})
+    End Sub
+
     ''' <summary>A control of a form found by name, also controls of the client's base form.</summary>
     Public Shared Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
         Return CType(parent.Controls.Find(name, True).First(), T)

@@ -1,12 +1,6 @@
-Imports System.Reflection
 
 ''' <summary>Jobs 13 and 14: macro shortcuts on the defect panel and the macro editor.</summary>
 Public Class MacroTests
-
-    ''' <summary>Raises an event of a control as Windows does, through its protected On... method.</summary>
-    Private Shared Sub Raise(ByVal control As Control, ByVal method As String, ByVal e As EventArgs)
-        control.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {e})
-    End Sub
 
     <Fact>
     Public Sub ShortcutFillsDefectPanel()
@@ -19,11 +13,11 @@ Public Class MacroTests
                 New XAttribute("Remark", "resolder R1")))).Save("MacroRepairSetting.xml")
             Dim form = host.Start(New Repair.frmDebugRepair, "SN1001", "Debug Repair")
             form.lvwTestInfor.Items(0).Selected = True
-            Raise(form.lvwTestInfor, "OnClick", EventArgs.Empty)
+            Host.Raise(form.lvwTestInfor, "OnClick", EventArgs.Empty)
             form.cmdFailDetail.PerformClick()
             form.lvwTestDetail.Items(0).Checked = True
             form.cmdDebug.PerformClick()
-            Raise(form, "OnKeyDown", New KeyEventArgs(Keys.F2))
+            Host.Raise(form, "OnKeyDown", New KeyEventArgs(Keys.F2))
             Assert.Empty(host.ErrorLines)
             Assert.Equal({"D-COLD", "RA-RESOLDER", "resolder R1", "R1"},
                          {form.txtDefect.Text, form.txtRepairAction.Text, form.txtDefectRemark.Text, form.cboDefectLoc.Text})
@@ -54,7 +48,7 @@ Public Class MacroTests
     ''' <summary>Fills the editor as the operator does: name, shortcut key, defect, rework action, location, remark.</summary>
     Private Shared Sub Fill(ByVal d As Repair.frmMacroRepair, ByVal name As String, ByVal key As Keys)
         d.txtMacroName.Text = name
-        Raise(d.txtShortcutkey, "OnKeyDown", New KeyEventArgs(key))
+        Host.Raise(d.txtShortcutkey, "OnKeyDown", New KeyEventArgs(key))
         For Each tree As TreeView In {d.tvwDefectList, d.tvwRepairAction}
             tree.SelectedNode = Nothing
             tree.SelectedNode = tree.Nodes(0).Nodes(0)
@@ -67,7 +61,7 @@ Public Class MacroTests
     Private Shared Sub Pick(ByVal d As Repair.frmMacroRepair, ByVal index As Integer)
         d.TabMacroRepair.SelectedTab = d.TabOverview
         d.lvwOverview.Items(index).Selected = True
-        Raise(d.lvwOverview, "OnDoubleClick", EventArgs.Empty)
+        Host.Raise(d.lvwOverview, "OnDoubleClick", EventArgs.Empty)
     End Sub
 
     Private Shared Function Saved() As XElement()

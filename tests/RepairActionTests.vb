@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Repair
 
 ''' <summary>
@@ -8,16 +7,11 @@ Imports Repair
 Public Class RepairActionTests
 
 #Region "Helpers"
-    ''' <summary>Raises a control's event through its protected On... method, as a user action would.</summary>
-    Private Shared Sub Raise(ByVal target As Control, ByVal method As String, ByVal e As EventArgs)
-        target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, New Object() {e})
-    End Sub
-
     ''' <summary>Starts the screen and opens the detail of the ICT test not yet repaired.</summary>
     Private Shared Function OpenTestDetail(ByVal host As Host, ByVal serial As String) As frmDebugRepair
         Dim form As frmDebugRepair = host.Start(New frmDebugRepair, serial, "Debug Repair")
         form.lvwTestInfor.Items.Cast(Of ListViewItem)().First(Function(r) r.Text = "ICT 1" AndAlso r.SubItems(3).Text = "No").Selected = True
-        Raise(form.lvwTestInfor, "OnClick", EventArgs.Empty)
+        Host.Raise(form.lvwTestInfor, "OnClick", EventArgs.Empty)
         form.cmdFailDetail.PerformClick()
         Return form
     End Function
@@ -34,7 +28,7 @@ Public Class RepairActionTests
     Private Shared Sub ChoosePart(ByVal form As frmDebugRepair, ByVal part As String)
         form.cboPart.SelectedIndex = -1
         form.cboPart.SelectedIndex = form.cboPart.FindStringExact(part)
-        Raise(form.cboPart, "OnLeave", EventArgs.Empty)
+        Host.Raise(form.cboPart, "OnLeave", EventArgs.Empty)
     End Sub
 
     ''' <summary>Answers the next replace-component dialog with the new part, serial and lot.</summary>
@@ -69,7 +63,7 @@ Public Class RepairActionTests
 
     ''' <summary>Clicks a column header and returns the rows' texts of column shown.</summary>
     Private Shared Function SortBy(ByVal list As ListView, ByVal column As Integer, ByVal shown As Integer) As String()
-        Raise(list, "OnColumnClick", New ColumnClickEventArgs(column))
+        Host.Raise(list, "OnColumnClick", New ColumnClickEventArgs(column))
         Return list.Items.Cast(Of ListViewItem)().Select(Function(r) r.SubItems(shown).Text).ToArray()
     End Function
 
@@ -158,7 +152,7 @@ Public Class RepairActionTests
             Host.Confirm(DialogResult.Cancel)
             form.cmdScrap.PerformClick()
             form.lvwOldDefect.Items(0).Selected = True
-            Raise(form.lvwOldDefect, "OnClick", EventArgs.Empty)
+            Host.Raise(form.lvwOldDefect, "OnClick", EventArgs.Empty)
             form.cmdDebug.PerformClick()
             form.tvwRepairAction.SelectedNode = form.tvwRepairAction.Nodes(0).Nodes(0)
             form.cmdAddDefect.PerformClick()
@@ -242,7 +236,7 @@ Public Class RepairActionTests
                     d.Close()
                 End Sub)
             ' The designer keeps the button hidden, so its Click is raised directly.
-            Raise(form.cmdDeassembly, "OnClick", EventArgs.Empty)
+            Host.Raise(form.cmdDeassembly, "OnClick", EventArgs.Empty)
             Assert.Equal({"R-10K", "R-22K", "C-100N", "U-MCU_B", "U-MCU2_B"}, components)
             Assert.Equal("", host.Errors)
         End Using
@@ -258,7 +252,7 @@ Public Class RepairActionTests
             Assert.Equal({"ICT 1", "FCT 1"}, SortBy(form.lvwTestInfor, 2, 0))
 
             form.lvwTestInfor.Items(0).Selected = True
-            Raise(form.lvwTestInfor, "OnClick", EventArgs.Empty)
+            Host.Raise(form.lvwTestInfor, "OnClick", EventArgs.Empty)
             form.cmdFailDetail.PerformClick()
             Assert.Equal({"F-R1", "F-C1"}, SortBy(form.lvwTestDetail, 2, 0))
             Assert.Equal({"F-C1", "F-R1"}, SortBy(form.lvwTestDetail, 1, 0))
