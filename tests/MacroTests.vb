@@ -1,4 +1,3 @@
-
 ''' <summary>Jobs 13 and 14: macro shortcuts on the defect panel and the macro editor.</summary>
 Public Class MacroTests
 
