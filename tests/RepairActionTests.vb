@@ -112,6 +112,20 @@ Public Class RepairActionTests
             Assert.Equal("pnlAddFailure", Front(form))
         End Using
     End Sub
+    ''' <summary>The failure tree is filtered by part family with the failure filter's own flag.</summary>
+    <Fact>
+    Public Sub AddFailure_FailureTreeFollowsTheRepairFamilyFilter()
+        Using host As New Host(edit:=Sub(d)
+                                          Host.Setting("REPAIRFILTERFAILURE", "OTHERS")(d)
+                                          Host.Setting("RepairFilterLookUpPFamily", "TRUE")(d)
+                                      End Sub)
+            Dim form As frmDebugRepair = OpenTestDetail(host, "SN1001")
+            form.cmdAddFailure.PerformClick()
+            Dim codes As String() = form.tvwFailure.Nodes.Cast(Of TreeNode)().SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)()).Select(Function(n) n.Text.Split(" "c)(0)).ToArray()
+            Assert.Contains("F-BOOT", codes)
+            Assert.DoesNotContain("F-FAN", codes)
+        End Using
+    End Sub
 #End Region
 
 #Region "Job 9: scrap"
