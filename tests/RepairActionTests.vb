@@ -112,6 +112,7 @@ Public Class RepairActionTests
             Assert.Equal("pnlAddFailure", Front(form))
         End Using
     End Sub
+
     ''' <summary>The failure tree is filtered by part family with the failure filter's own flag.</summary>
     <Fact>
     Public Sub AddFailure_FailureTreeFollowsTheRepairFamilyFilter()
