@@ -86,11 +86,9 @@ Namespace FlexFlow
 
     Public Class ProductStructure
         Public ReadOnly Property Part As Part
-        Friend ReadOnly Row As XElement
 
-        Friend Sub New(ByVal part As Part, ByVal row As XElement)
+        Friend Sub New(ByVal part As Part)
             Me.Part = part
-            Me.Row = row
         End Sub
 
         Public ReadOnly Property PartNumber As String
@@ -109,7 +107,7 @@ Namespace FlexFlow
         Public Function GetChildren() As ProductStructureCollection
             Dim result As New ProductStructureCollection
             For Each bom As XElement In Rows("Bom").Where(Function(b) Int(b, "parent") = Part.ID)
-                result.Add(New ProductStructure(Part.ById(Int(bom, "part")), bom))
+                result.Add(New ProductStructure(Part.ById(Int(bom, "part"))))
             Next
             Return result
         End Function
@@ -124,15 +122,11 @@ Namespace FlexFlow
     End Class
 
     Public Class Task
-        Public ReadOnly Property ID As Integer
-        Public ReadOnly Property Name As String
         Public ReadOnly Property TaskGroup As TaskGroup
         Private ReadOnly m_Row As XElement
 
         Friend Sub New(ByVal e As XElement)
             m_Row = e
-            ID = Int(e, "id")
-            Name = Str(e, "name")
             TaskGroup = New TaskGroup(Int(e, "group"))
         End Sub
 
@@ -250,14 +244,12 @@ Namespace FlexFlow
     End Class
 
     Public Class Failure
-        Public ReadOnly Property ID As Integer
+        Inherits DescribedRow
         Public ReadOnly Property FailureCode As String
-        Public ReadOnly Property Description As String
 
         Friend Sub New(ByVal e As XElement)
-            ID = Int(e, "id")
+            MyBase.New(e)
             FailureCode = Str(e, "code")
-            Description = Str(e, "description")
         End Sub
     End Class
 
@@ -267,14 +259,12 @@ Namespace FlexFlow
     End Class
 
     Public Class Defect
-        Public ReadOnly Property ID As Integer
+        Inherits DescribedRow
         Public ReadOnly Property DefectCode As String
-        Public ReadOnly Property Description As String
 
         Friend Sub New(ByVal e As XElement)
-            ID = Int(e, "id")
+            MyBase.New(e)
             DefectCode = Str(e, "code")
-            Description = Str(e, "description")
         End Sub
     End Class
 
@@ -292,14 +282,12 @@ Namespace FlexFlow
     End Class
 
     Public Class ReworkAction
-        Public ReadOnly Property ID As Integer
+        Inherits DescribedRow
         Public ReadOnly Property ReworkActionCode As String
-        Public ReadOnly Property Description As String
 
         Friend Sub New(ByVal e As XElement)
-            ID = Int(e, "id")
+            MyBase.New(e)
             ReworkActionCode = Str(e, "code")
-            Description = Str(e, "description")
         End Sub
     End Class
 
@@ -399,21 +387,17 @@ Namespace FlexFlow
     End Class
 
     Public Class Vendor
-        Public ReadOnly Property ID As Integer
         Public ReadOnly Property Code As String
 
         Friend Sub New(ByVal e As XElement)
-            ID = Int(e, "id")
             Code = Str(e, "code")
         End Sub
     End Class
 
     Public Class MaterialUnit
-        Public ReadOnly Property ID As Integer
         Public ReadOnly Property SerialNumber As String
 
         Friend Sub New(ByVal e As XElement)
-            ID = Int(e, "id")
             SerialNumber = Str(e, "serial")
         End Sub
     End Class

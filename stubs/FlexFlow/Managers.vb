@@ -8,14 +8,14 @@ Namespace FlexFlow
             Doc = XDocument.Load(dataFile)
             DataPath = dataFile
             EmployeeMgr.CurrentEmployee = EmployeeMgr.GetEmployee(userName)
-            Dim station As XElement = Rows("Station").FirstOrDefault(Function(s) Same(Str(s, "description"), stationName))
+            Dim station As XElement = Find("Station", "description", stationName)
             If EmployeeMgr.CurrentEmployee Is Nothing OrElse station Is Nothing Then Throw New FFSystem.FFException("Unknown operator or station: " & userName & ", " & stationName)
             StationMgr.CurrentStation = New Station(station)
         End Sub
 
         ''' <summary>The task of this name (the host's part).</summary>
         Public Shared Function GetTask(ByVal name As String) As Task
-            Dim e As XElement = Rows("Task").FirstOrDefault(Function(t) Same(Str(t, "name"), name))
+            Dim e As XElement = Find("Task", "name", name)
             Return If(e Is Nothing, Nothing, New Task(e))
         End Function
 
@@ -45,7 +45,7 @@ Namespace FlexFlow
         Public Shared Property CurrentEmployee As Employee
 
         Friend Shared Function GetEmployee(ByVal userName As String) As Employee
-            Dim e As XElement = Rows("Employee").FirstOrDefault(Function(x) Same(Str(x, "user"), userName))
+            Dim e As XElement = Find("Employee", "user", userName)
             Return If(e Is Nothing, Nothing, New Employee(e))
         End Function
     End Class
@@ -74,14 +74,14 @@ Namespace FlexFlow
 
     Public NotInheritable Class VendorMgr
         Public Shared Function GetVendorByCode(ByVal code As String) As Vendor
-            Dim e As XElement = Rows("Vendor").FirstOrDefault(Function(v) Same(Str(v, "code"), code))
+            Dim e As XElement = Find("Vendor", "code", code)
             Return If(e Is Nothing, Nothing, New Vendor(e))
         End Function
     End Class
 
     Public NotInheritable Class MaterialUnitMgr
         Public Shared Function GetMaterialUnitBySerialNumber(ByVal serial As String) As MaterialUnit
-            Dim e As XElement = Rows("MaterialUnit").FirstOrDefault(Function(m) Same(Str(m, "serial"), serial))
+            Dim e As XElement = Find("MaterialUnit", "serial", serial)
             Return If(e Is Nothing, Nothing, New MaterialUnit(e))
         End Function
     End Class
@@ -126,15 +126,15 @@ Namespace FlexFlow
 
         ''' <summary>The part itself and everything in its product structure.</summary>
         Public Shared Function GetAllProductStructure(ByVal part As Part) As ProductStructureCollection
-            Dim result As New ProductStructureCollection From {New ProductStructure(part, Nothing)}
+            Dim result As New ProductStructureCollection From {New ProductStructure(part)}
             For Each bom As XElement In StructureRows(part)
-                result.Add(New ProductStructure(Part.ById(Int(bom, "part")), bom))
+                result.Add(New ProductStructure(Part.ById(Int(bom, "part"))))
             Next
             Return result
         End Function
 
         Public Shared Function GetProductStructure(ByVal part As Part) As ProductStructure
-            Return New ProductStructure(part, Nothing)
+            Return New ProductStructure(part)
         End Function
 
         Public Shared Function GetAllProdStrucRefDesignator(ByVal part As Part, ByVal a As Boolean) As ProdStrucRefDesignatorCollection
@@ -265,13 +265,13 @@ Namespace FlexFlow
 
     Public NotInheritable Class UnitMgr
         Public Shared Function GetUnit(ByVal serialNumber As String, ByVal unitType As String, ByVal other As String) As Unit
-            Dim e As XElement = Rows("Unit").FirstOrDefault(Function(u) Same(Str(u, "serial"), serialNumber))
+            Dim e As XElement = Find("Unit", "serial", serialNumber)
             Return If(e Is Nothing, Nothing, New Unit(e))
         End Function
 
         ''' <summary>Sets the unit's status and records it in the status history; not saved until the commit.</summary>
         Public Shared Sub ChangeUnitStatus(ByVal unit As Unit, ByVal status As String, ByVal reason As String, ByVal comment As String)
-            Dim statusRow As XElement = Rows("UnitStatus").FirstOrDefault(Function(s) Same(Str(s, "description"), status))
+            Dim statusRow As XElement = Find("UnitStatus", "description", status)
             If statusRow Is Nothing Then Throw New FFSystem.FFException("Unknown unit status: " & status)
             Dim reasonRow As XElement = Rows("Reason").FirstOrDefault(Function(r) Int(r, "status") = Int(statusRow, "id") AndAlso Same(Str(r, "description"), reason))
             unit.Row.SetAttributeValue("status", Int(statusRow, "id"))

@@ -14,6 +14,11 @@ Namespace FlexFlow
             Return Rows(table).FirstOrDefault(Function(e) Int(e, "id") = id)
         End Function
 
+        ''' <summary>The first row whose attribute holds the value, ignoring case; Nothing when none does.</summary>
+        Friend Function Find(ByVal table As String, ByVal name As String, ByVal value As String) As XElement
+            Return Rows(table).FirstOrDefault(Function(e) Same(Str(e, name), value))
+        End Function
+
         Friend Function Str(ByVal e As XElement, ByVal name As String) As String
             Dim a As XAttribute = e.Attribute(name)
             Return If(a Is Nothing, "", a.Value)
@@ -72,7 +77,8 @@ Namespace FlexFlow
                 parent.Children.Add(nodes(Int(e, "id")))
             Next
             ' A group whose members the filters all left out is left out too.
-            Dim groups As New HashSet(Of T)(nodes.Where(Function(n) Rows(table).Any(Function(r) Int(r, "parent") = n.Key)).Select(Function(n) n.Value))
+            Dim parentIds As New HashSet(Of Integer)(Rows(table).Select(Function(r) Int(r, "parent")))
+            Dim groups As New HashSet(Of T)(nodes.Where(Function(n) parentIds.Contains(n.Key)).Select(Function(n) n.Value))
             Dim prune As Action(Of List(Of T)) = Nothing
             prune = Sub(list)
                         list.ForEach(Sub(n) prune(n.Children))
