@@ -96,10 +96,10 @@ Public Class DebugRepairTests
             Check(form, "F-R1")
             form.cmdDebug.PerformClick()
             form.cboDefectType.SelectedIndex = form.cboDefectType.FindStringExact("Component")
-            ChoosePart(form, "R-10K")
+            Host.ChoosePart(form, "R-10K")
             form.cmdGetDefect.PerformClick()
             Assert.Equal({"D-MISS", "D-BROKEN", "D-WRONG"}, Leaves(form.tvwDefectList))
-            ChoosePart(form, "U-MCU_B")
+            Host.ChoosePart(form, "U-MCU_B")
             form.cmdGetDefect.PerformClick()
             Assert.Equal({"D-MISS", "D-BROKEN", "D-WRONG", "D-LIFT"}, Leaves(form.tvwDefectList))
             Assert.Equal("", host.Errors)
@@ -159,9 +159,7 @@ Public Class DebugRepairTests
             form.cmdComplete.PerformClick()
             Assert.True(Host.Find(Of Panel)(form, "pnlNextOutGoingUnitState").Visible)
             Assert.False(form.IsDisposed)
-            Dim states As ComboBox = Host.Find(Of ComboBox)(form, "cboUnitOutputStatus")
-            states.SelectedIndex = states.FindStringExact("FCT")
-            Host.Find(Of Button)(form, "btnUnitOutputOK").PerformClick()
+            Host.ChooseNextState(form, "FCT")
             Assert.True(form.IsDisposed OrElse Not form.Visible)
             Assert.Equal("", host.Errors)
             Dim saved As XDocument = host.Saved()
@@ -256,17 +254,10 @@ Public Class DebugRepairTests
         form.lvwTestDetail.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = failure).Checked = True
     End Sub
 
-    ''' <summary>Picks a part from the list as the operator does: choose it, then leave the combo.</summary>
-    Private Shared Sub ChoosePart(ByVal form As Repair.frmDebugRepair, ByVal part As String)
-        form.cboPart.Focus()
-        form.cboPart.SelectedIndex = form.cboPart.Items.IndexOf(part)
-        form.txtDefectRemark.Focus()
-    End Sub
-
     Private Shared Sub PickDefect(ByVal form As Repair.frmDebugRepair, ByVal defect As String, ByVal action As String, ByVal part As String)
         form.tvwDefectList.SelectedNode = Leaf(form.tvwDefectList, defect)
         form.tvwRepairAction.SelectedNode = Leaf(form.tvwRepairAction, action)
-        ChoosePart(form, part)
+        Host.ChoosePart(form, part)
     End Sub
 
     Private Shared Sub AddDefect(ByVal form As Repair.frmDebugRepair, ByVal failure As String, ByVal defect As String, ByVal action As String, ByVal part As String, Optional ByVal remark As String = "")

@@ -64,6 +64,20 @@ Public Class Host
         target.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, New Object() {If(e, EventArgs.Empty)})
     End Sub
 
+    ''' <summary>Chooses the next unit state on the base form's panel and confirms it.</summary>
+    Public Shared Sub ChooseNextState(ByVal form As Form, ByVal state As String)
+        Dim states As ComboBox = Find(Of ComboBox)(form, "cboUnitOutputStatus")
+        states.SelectedItem = states.Items.Cast(Of Object)().First(Function(s) s.ToString() = state)
+        Find(Of Button)(form, "btnUnitOutputOK").PerformClick()
+    End Sub
+
+    ''' <summary>Chooses a part of the debug/repair screen's list and leaves the box, as the operator does.</summary>
+    Public Shared Sub ChoosePart(ByVal form As Repair.frmDebugRepair, ByVal part As String)
+        form.cboPart.SelectedIndex = -1
+        form.cboPart.SelectedIndex = form.cboPart.FindStringExact(part)
+        Raise(form.cboPart, "OnLeave")
+    End Sub
+
     ''' <summary>A control of a form found by name, also controls of the client's base form.</summary>
     Public Shared Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
         Return CType(parent.Controls.Find(name, True).First(), T)

@@ -24,13 +24,6 @@ Public Class RepairActionTests
         form.tvwRepairAction.SelectedNode = form.tvwRepairAction.Nodes(1).Nodes(0)
     End Sub
 
-    ''' <summary>Chooses a part from the list and leaves the box.</summary>
-    Private Shared Sub ChoosePart(ByVal form As frmDebugRepair, ByVal part As String)
-        form.cboPart.SelectedIndex = -1
-        form.cboPart.SelectedIndex = form.cboPart.FindStringExact(part)
-        Host.Raise(form.cboPart, "OnLeave", EventArgs.Empty)
-    End Sub
-
     ''' <summary>Answers the next replace-component dialog with the new part, serial and lot.</summary>
     Private Shared Sub AnswerReplacement(ByVal newPart As String, Optional ByVal serial As String = "", Optional ByVal lot As String = "")
         Host.Answer(Of Assembly.frmPSAssembly)(
@@ -52,13 +45,6 @@ Public Class RepairActionTests
                 Host.Find(Of TextBox)(d, "txtPassword").Text = user
                 Host.Find(Of Button)(d, "btnOK").PerformClick()
             End Sub)
-    End Sub
-
-    ''' <summary>Chooses the next unit state on the base form's panel and confirms it.</summary>
-    Private Shared Sub ChooseNextState(ByVal form As Form, ByVal state As String)
-        Dim states As ComboBox = Host.Find(Of ComboBox)(form, "cboUnitOutputStatus")
-        states.SelectedItem = states.Items.Cast(Of Object)().First(Function(s) s.ToString() = state)
-        Host.Find(Of Button)(form, "btnUnitOutputOK").PerformClick()
     End Sub
 
     ''' <summary>Clicks a column header and returns the rows' texts of column shown.</summary>
@@ -152,7 +138,7 @@ Public Class RepairActionTests
             Host.Confirm()
             form.cmdScrap.PerformClick()
             Assert.True(Host.Find(Of Panel)(form, "pnlNextOutGoingUnitState").Visible)
-            ChooseNextState(form, "FCT")
+            Host.ChooseNextState(form, "FCT")
             Assert.True(form.IsDisposed)
             Dim unit As XElement = host.Saved().Root.Elements("Unit").First(Function(u) u.@serial = "SN1002")
             Assert.Equal({"2", "11"}, {unit.@status, unit.@state})
@@ -172,7 +158,7 @@ Public Class RepairActionTests
             form.tvwRepairAction.SelectedNode = form.tvwRepairAction.Nodes(0).Nodes(0)
             form.cmdAddDefect.PerformClick()
             form.cmdComplete.PerformClick()
-            ChooseNextState(form, "ICT")
+            Host.ChooseNextState(form, "ICT")
             Dim saved As XDocument = host.Saved()
             Assert.Single(saved.Root.Elements("Repair").Where(Function(r) r.@unit = "2" AndAlso r.@debug = "1"))
             Assert.Equal("1", saved.Root.Elements("Unit").First(Function(u) u.@serial = "SN1002").@status)
@@ -186,7 +172,7 @@ Public Class RepairActionTests
         Using host As New Host()
             Dim form As frmDebugRepair = OpenTestDetail(host, "SN1001")
             DebugRow(form, 0)
-            ChoosePart(form, "U-MCU_B")
+            Host.ChoosePart(form, "U-MCU_B")
             Assert.True(form.GroupBox4.Visible)
             Assert.Equal({"U-MCU2_B"}, form.cboAlternatePart.Items.Cast(Of Object)().Select(Function(p) p.ToString()))
             form.cmdAddDefect.PerformClick()
@@ -211,7 +197,7 @@ Public Class RepairActionTests
         Using host As New Host()
             Dim form As frmDebugRepair = OpenTestDetail(host, "SN1001")
             DebugRow(form, 0)
-            ChoosePart(form, "R-10K")
+            Host.ChoosePart(form, "R-10K")
             AnswerReplacement("R-22K", "MU-0001", "LOT9")
             form.btnComponentChanged.PerformClick()
             form.cmdAddDefect.PerformClick()
@@ -229,7 +215,7 @@ Public Class RepairActionTests
             Dim form As frmDebugRepair = OpenTestDetail(host, "SN1001")
             For row As Integer = 0 To 1
                 DebugRow(form, row)
-                ChoosePart(form, "R-10K")
+                Host.ChoosePart(form, "R-10K")
                 AnswerReplacement("R-22K")
                 form.btnComponentChanged.PerformClick()
                 If row = 0 Then form.cmdAddDefect.PerformClick()
@@ -275,7 +261,7 @@ Public Class RepairActionTests
             ' F-C1 gets a component defect (D-MISS), F-R1 a solder defect (D-COLD).
             For Each defect As Integer In {1, 0}
                 DebugRow(form, form.lvwTestDetail.Items.Cast(Of ListViewItem)().First(Function(r) Not r.Checked AndAlso r.BackColor <> Color.AliceBlue).Index, defect)
-                ChoosePart(form, "R-10K")
+                Host.ChoosePart(form, "R-10K")
                 form.cmdAddDefect.PerformClick()
             Next
             Assert.Equal({"F-R1", "F-C1"}, SortBy(form.lvwDefect, 1, 0))
