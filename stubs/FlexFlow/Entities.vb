@@ -66,10 +66,19 @@ Namespace FlexFlow
             Return If(e Is Nothing, Nothing, New Part(e))
         End Function
 
-        ''' <summary>The locations where this part is placed in a product structure.</summary>
+        ''' <summary>The top part of the product structure this part was read from; Nothing when read on its own.</summary>
+        Friend m_StructureTop As Part
+
+        ''' <summary>The part of a row of the product structure under top.</summary>
+        Friend Shared Function InStructure(ByVal bom As XElement, ByVal top As Part) As Part
+            InStructure = ById(Int(bom, "part"))
+            InStructure.m_StructureTop = top
+        End Function
+
+        ''' <summary>The locations where this part is placed in the structure it was read from, or in any.</summary>
         Public Function ReferenceDesignators() As RefDesignatorCollection
             Dim result As New RefDesignatorCollection
-            For Each location As String In Rows("Bom").Where(Function(b) Int(b, "part") = ID).SelectMany(Function(b) PartMgr.Locations(b)).Distinct()
+            For Each location As String In If(m_StructureTop Is Nothing, Rows("Bom"), PartMgr.StructureRows(m_StructureTop)).Where(Function(b) Int(b, "part") = ID).SelectMany(Function(b) PartMgr.Locations(b)).Distinct()
                 result.Add(New RefDesignator With {.Location = location})
             Next
             Return result
@@ -107,7 +116,7 @@ Namespace FlexFlow
         Public Function GetChildren() As ProductStructureCollection
             Dim result As New ProductStructureCollection
             For Each bom As XElement In Rows("Bom").Where(Function(b) Int(b, "parent") = Part.ID)
-                result.Add(New ProductStructure(Part.ById(Int(bom, "part"))))
+                result.Add(New ProductStructure(Part.InStructure(bom, If(Part.m_StructureTop, Part))))
             Next
             Return result
         End Function

@@ -92,7 +92,7 @@ Namespace FlexFlow
         End Function
 
         ''' <summary>Every row of the part's product structure, at any depth.</summary>
-        Private Shared Function StructureRows(ByVal part As Part) As List(Of XElement)
+        Friend Shared Function StructureRows(ByVal part As Part) As List(Of XElement)
             Dim result As New List(Of XElement)
             For Each bom As XElement In Rows("Bom").Where(Function(b) Int(b, "parent") = part.ID)
                 result.Add(bom)
@@ -111,7 +111,7 @@ Namespace FlexFlow
         Public Shared Function GetPartFromLocation(ByVal unit As Unit, ByVal location As String, ByVal a As Boolean, ByVal b As Boolean) As PartCollection
             Dim result As New PartCollection
             For Each bom As XElement In StructureRows(unit.Part).Where(Function(r) Locations(r).Any(Function(l) Same(l, location)))
-                result.Add(Part.ById(Int(bom, "part")))
+                result.Add(Part.InStructure(bom, unit.Part))
             Next
             Return result
         End Function
@@ -119,7 +119,7 @@ Namespace FlexFlow
         Public Shared Function GetCriticalParts(ByVal part As Part) As PartCollection
             Dim result As New PartCollection
             For Each bom As XElement In StructureRows(part).Where(Function(r) Same(Str(r, "critical"), "true"))
-                result.Add(Part.ById(Int(bom, "part")))
+                result.Add(Part.InStructure(bom, part))
             Next
             Return result
         End Function
@@ -128,7 +128,7 @@ Namespace FlexFlow
         Public Shared Function GetAllProductStructure(ByVal part As Part) As ProductStructureCollection
             Dim result As New ProductStructureCollection From {New ProductStructure(part)}
             For Each bom As XElement In StructureRows(part)
-                result.Add(New ProductStructure(Part.ById(Int(bom, "part"))))
+                result.Add(New ProductStructure(Part.InStructure(bom, part)))
             Next
             Return result
         End Function
