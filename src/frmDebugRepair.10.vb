@@ -532,7 +532,7 @@ Namespace Repair
             frmMacro.MacroSetting_MyBaseTask = Me.Task
             frmMacro.m_FilterLookUp = m_FilterLookUp
             '... Defect List Box Look Up.
-            frmMacro.m_FilterLookUp_None = m_FilterLookUp
+            frmMacro.m_FilterLookUp_None = m_FilterLookUp_None
             frmMacro.m_FilterLookUp_StTyID = m_FilterLookUp_StTyID
             frmMacro.m_FilterLookUp_Part = m_FilterLookUp_Part
             frmMacro.m_FilterLookUp_PartFamily = m_FilterLookUp_PartFamily
@@ -561,6 +561,7 @@ Namespace Repair
                 End If
             End If
             frmMacro.ShowDialog()
+            frmMacro.Dispose()
             ' Shortcuts are reloaded after the modal dialog closes, so edits take effect on the
             ' next key press.
             LoadMacroShortCut()

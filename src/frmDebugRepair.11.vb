@@ -171,7 +171,7 @@ Partial Public Class frmDebugRepair
         oFrmMacroSetting.MacroSetting_MyBaseUnit = Unit
         oFrmMacroSetting.MacroSetting_MyBaseTask = Task
         oFrmMacroSetting.m_FilterLookUp = m_FilterLookUp
-        oFrmMacroSetting.m_FilterLookUp_None = m_FilterLookUp
+        oFrmMacroSetting.m_FilterLookUp_None = m_FilterLookUp_None
         oFrmMacroSetting.m_FilterLookUp_StTyID = m_FilterLookUp_StTyID
         oFrmMacroSetting.m_FilterLookUp_Part = m_FilterLookUp_Part
         oFrmMacroSetting.m_FilterLookUp_PartFamily = m_FilterLookUp_PartFamily
@@ -204,6 +204,7 @@ Partial Public Class frmDebugRepair
         ' The reload runs after the modal dialog closes, whatever its result, so the shortcut list
         ' matches the file as it is at that moment.
         oFrmMacroSetting.ShowDialog()
+        oFrmMacroSetting.Dispose()
 
         'refresh the macro front setting collection
         LoadMacroShortCut()

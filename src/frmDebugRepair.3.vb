@@ -958,6 +958,7 @@ Partial Public Class frmDebugRepair
         Me.GroupBox2.Controls.Add(Me.txtTestedTime)
         Me.GroupBox2.Controls.Add(Me.txtStation)
         Me.GroupBox2.Controls.Add(Me.txtEmployee)
+        Me.GroupBox2.Controls.Add(Me.lblEmployee)
         Me.GroupBox2.Controls.Add(Me.lblStation)
         Me.GroupBox2.Controls.Add(Me.PictureBox4)
         Me.GroupBox2.Font = New System.Drawing.Font("Verdana", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))

@@ -142,9 +142,7 @@ Partial Public Class frmDebugRepair
 
 
             ' A limit of 0 turns the check off. For example, a limit of 3 with 3 earlier repairs
-            ' blocks the unit, and 2 repairs lets it through. Both sides of And are always
-            ' evaluated, so CInt runs even when the limit is 0. An empty REPAIRLIMIT makes CInt
-            ' throw, and the general catch reports it.
+            ' blocks the unit, and 2 repairs lets it through. An empty REPAIRLIMIT reads as 0.
             If RepairMgr.GetRepairCount(Unit) >= CInt(m_RepairLimit) And CInt(m_RepairLimit) <> 0 Then
 
                 m_oErrForm.RaiseError(1000079, GetLabelTextFromCode(1200242) & "=" & CStr(RepairMgr.GetRepairCount(Unit)), "")
@@ -312,9 +310,11 @@ Partial Public Class frmDebugRepair
 
             ' Any value other than empty or FALSE, such as YES or 1, turns macro repair on.
             m_AllowMacroRepair = IIf(UCase(Task.GetSetting("MACROREPAIR")) = "" Or UCase(Task.GetSetting("MACROREPAIR")) = "FALSE", False, True)
-            ' Empty filter settings become NONE, so later comparisons never see an empty string.
+            ' Empty filter settings become NONE and an empty repair limit 0, so later comparisons
+            ' never see an empty string.
             If m_FilterLookUp = "" Then m_FilterLookUp = "NONE"
             If m_MTfilter = "" Then m_MTfilter = "NONE"
+            If m_RepairLimit = "" Then m_RepairLimit = "0"
             If m_AML = "" Then m_AML = "FALSE"
             ' This must run before the AlternatePart check below. Forcing CriticalComp to FALSE
             ' for non-BOM stations also forces AlternatePart to FALSE.

@@ -22,7 +22,9 @@ Partial Public Class frmDebugRepair
         Dim TheLocation As String
 
         Try
-            TheEmployee = m_RepairHistory.Debug.Test.Employee.UserName
+            If Not m_RepairHistory.Debug.Test.Employee Is Nothing Then
+                TheEmployee = m_RepairHistory.Debug.Test.Employee.UserName
+            End If
 
             If Not m_RepairHistory.Debug.Part Is Nothing Then
                 ThePartNumber = m_RepairHistory.Debug.Part.PartNumber

@@ -371,12 +371,11 @@ Label1:
                     Me.lvwOldDefect.Visible = False 'CTQ
                     With Me
                         .txtStation.Text = .m_SelectedTest.Station.Description
-                        ' Employee is not checked here as it is in the list. When it is Nothing,
-                        ' the error path is taken with txtStation already filled.
-                        .txtEmployee.Text = .m_SelectedTest.Employee.UserName
+                        ' A test with no employee shows an empty employee, as in the list.
+                        .txtEmployee.Text = If(.m_SelectedTest.Employee Is Nothing, "", .m_SelectedTest.Employee.UserName)
                         .txtTestedTime.Text = .m_SelectedTest.TestStartTime
                         .txtDefectStation.Text = .m_SelectedTest.Station.Description
-                        .txtDefectEmployee.Text = .m_SelectedTest.Employee.UserName
+                        .txtDefectEmployee.Text = If(.m_SelectedTest.Employee Is Nothing, "", .m_SelectedTest.Employee.UserName)
                         .txtDefectTime.Text = .m_SelectedTest.TestStartTime
                     End With
                     DisplayTestInfor()

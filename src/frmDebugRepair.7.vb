@@ -87,9 +87,9 @@ Partial Public Class frmDebugRepair
                         Exit Sub
                     End If
                 End If
-                ' A non-empty test detail list means the defect applies to the checked failures.
-                ' An empty list means it applies to the old defect held in m_DebugInfor.
-                If lvwTestDetail.Items.Count > 0 Then
+                ' Checked failures mean the defect applies to them, as in cmdDebug_Click. With
+                ' none checked it applies to the old defect held in m_DebugInfor.
+                If lvwTestDetail.CheckedItems.Count > 0 Then
                     'This is new failure
 
 
@@ -176,9 +176,8 @@ Partial Public Class frmDebugRepair
                             Exit Sub
                         End If
                         If cboPart.Text <> "" Then
-                            ' Only a selection past the first entry is checked for missing item
-                            ' data.
-                            If cboPart.SelectedIndex > 0 Then
+                            ' Only a selected entry is checked for missing item data.
+                            If cboPart.SelectedIndex >= 0 Then
                                 If cboPart.ItemData(cboPart.SelectedIndex) Is Nothing Then
                                     m_oErrForm.RaiseError(1000015, Unit.SerialNumber)
                                     cboPart.Text = ""
@@ -482,7 +481,7 @@ Partial Public Class frmDebugRepair
                     ' m_SelectedTest must be set here. If it is Nothing, the generic handler
                     ' reports the error.
                     .txtNewFailureStation.Text = m_SelectedTest.Station.Description
-                    .txtNewFailureEmployee.Text = m_SelectedTest.Employee.UserName
+                    .txtNewFailureEmployee.Text = If(m_SelectedTest.Employee Is Nothing, "", m_SelectedTest.Employee.UserName)
                     .txtNewFailureTestedTime.Text = (m_SelectedTest.TestStartTime)
                 End With
                 txtNewFailure.Text = ""

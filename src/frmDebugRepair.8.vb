@@ -365,9 +365,9 @@ Partial Public Class frmDebugRepair
             Else
                 oTestInfor = lvwTestInfor.SelectedItems(0).Tag
             End If
-            ' Every row, including the one just coloured LemonChiffon, ends up White.
+            ' Every row but the current test's ends up White.
             For i = 0 To lvwTestInfor.Items.Count - 1
-                lvwTestInfor.Items(i).BackColor = Color.White
+                If Not lvwTestInfor.Items(i).Tag Is m_SelectedTest Then lvwTestInfor.Items(i).BackColor = Color.White
             Next
             If Not oTestInfor Is Nothing Then
                 ShowRepairHistory(oTestInfor)

@@ -66,11 +66,10 @@ Partial Public Class frmDebugRepair
             Dim MeasureCol As FlexFlow.MeasurementDetailCollection = TestMgr.GetFailedTestMeasurements(m_SelectedTest)
             If Not MeasureCol Is Nothing Then
                 For Each Measure As FlexFlow.MeasurementDetail In MeasureCol
-                    ' Set for every returned measurement, passing ones included, so a test whose
-                    ' measurements all passed still counts as having failures and leaves the grid
-                    ' empty.
-                    IsHaveFailure = True
+                    ' Only failed measurements count, so a test whose measurements all passed
+                    ' falls back to the debug grid.
                     If Measure.IsPass = False Then
+                        IsHaveFailure = True
                         Dim lv As New System.Windows.Forms.ListViewItem()
                         Me.lvwTestDetail.Items.Add(lv)
 

@@ -448,6 +448,9 @@ Public Class frmMacroRepair
             m_TotalRecord = m_TotalRecord + 1
         ElseIf m_Action = RepairAction.Edit Then
             If m_RepairPosition > 0 Then
+                ' The entry at its 1-based position is changed in place, so it keeps its place in
+                ' the saved file.
+                mMacroRepair = m_RepairSettingCols.Item(m_RepairPosition)
                 mMacroRepair.ConnectionName = m_PCName
                 mMacroRepair.ConnectionDB = m_DBName
                 mMacroRepair.MacroName = txtMacroName.Text
@@ -461,12 +464,6 @@ Public Class frmMacroRepair
                 mMacroRepair.RefDesignator = cboDefectLoc.Text
                 mMacroRepair.Remark = txtDefectRemark.Text
                 mMacroRepair.Position = m_RepairPosition
-
-                ' The entry is removed at its 1-based position and added again without a key.
-                ' Positions are renumbered from file order on the next LoadMacroListView, so a
-                ' caller that needs the same position afterwards must keep its own copy.
-                m_RepairSettingCols.Remove(m_RepairPosition)
-                m_RepairSettingCols.Add(mMacroRepair)
             End If
 
         End If
@@ -853,9 +850,9 @@ Public Class frmMacroRepair
     Private Sub cmdAddMacro_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdAddMacro.Click
         Try
             m_Action = RepairAction.AddNew
-            ' The new entry's Position is one past the current one. Its real position is
+            ' The new entry is added at the end, one past the last one. Its position is
             ' reassigned from file order after the save and reload.
-            m_RepairPosition = m_RepairPosition + 1
+            m_RepairPosition = m_RepairSettingCols.Count + 1
             txtMacroName.Text = ""
             txtShortcutkey.Text = ""
             m_GetKeyCode = 0

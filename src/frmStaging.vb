@@ -290,7 +290,11 @@ Public Class frmStaging
             Dim myHis As HistoryUnitStatusCollection
             myHis = UnitMgr.GetUnitLatestStatusHistory(Unit, Unit.LooperCount, False)
             ' Each history entry overwrites the fields, so the last entry wins for comment and
-            ' user. The hold type changes only when an entry carries a reason.
+            ' user. The hold type changes only when an entry carries a reason. The fields are
+            ' cleared first so that nothing of a unit shown before stays.
+            txtHoldTypeInfor.Text = ""
+            txtCommentInfor.Text = ""
+            txtUserInfor.Text = ""
             For Each oHis As HistoryUnitStatus In myHis
                 If oHis.UnitStatusReason Is Nothing = False Then
                     txtHoldTypeInfor.Text = oHis.UnitStatusReason.Description

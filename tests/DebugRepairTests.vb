@@ -28,6 +28,11 @@ Public Class DebugRepairTests
             Assert.Equal("3", form.lblDisRepairCount.Text)
             Assert.Equal(3, form.lvwRepairHisory.Items.Count)
         End Using
+        Using host As New Host(edit:=Host.Setting("REPAIRLIMIT", ""))
+            Dim form As Repair.frmDebugRepair = host.Start(New Repair.frmDebugRepair, "SN1004", "Debug Repair")
+            Assert.Equal("", host.Errors)
+            Assert.Equal(3, form.lvwRepairHisory.Items.Count)
+        End Using
     End Sub
 
     ' Job 2: a test's failed measurements, or its earlier debug records when it has none.
@@ -44,6 +49,13 @@ Public Class DebugRepairTests
             form.cmdFailDetail.PerformClick()
             Assert.Equal({"F-C1|C1 low|70|110|90|C1 capacitance|LIMIT"}, Rows(form.lvwTestDetail, 7))
             Assert.Equal("", host.Errors)
+        End Using
+        ' A test with no employee shows its detail and repair history with the employee left empty.
+        Using host As New Host(edit:=Sub(d) d.Root.Elements("Test").Single(Function(t) t.@id = "4").Attribute("employee").Remove())
+            Dim form As Repair.frmDebugRepair = Detail(host, "SN1002", "2026-11-20 10:00:00")
+            Assert.Equal("", host.Errors)
+            Assert.Equal({"", "F-C1"}, {form.txtEmployee.Text, form.lvwTestDetail.Items(0).Text})
+            Assert.Equal(1, form.lvwRepairHisory.Items.Count)
         End Using
     End Sub
 
@@ -166,6 +178,19 @@ Public Class DebugRepairTests
             Dim repair As XElement = saved.Root.Elements("Repair").Last()
             Assert.Equal({"2", "1", "3", "Reflowed"}, {"unit", "debug", "action", "remark"}.Select(Function(a) repair.Attribute(a).Value))
             Assert.Equal("11", saved.Root.Elements("Unit").Single(Function(u) u.Attribute("serial").Value = "SN1002").Attribute("state").Value)
+        End Using
+        ' An old defect debugged while another test's failures are listed, none of them checked.
+        Using host As New Host()
+            Dim form As Repair.frmDebugRepair = Detail(host, "SN1002", "2026-12-02 10:00:00")
+            form.lvwOldDefect.Items(0).Selected = True
+            Host.Raise(form.lvwOldDefect, "OnClick")
+            form.cmdHome.PerformClick()
+            SelectTest(form, "2026-11-20 10:00:00")
+            form.cmdFailDetail.PerformClick()
+            form.cmdDebug.PerformClick()
+            form.tvwRepairAction.SelectedNode = Leaf(form.tvwRepairAction, "RA-REFLOW")
+            form.cmdAddDefect.PerformClick()
+            Assert.Equal({"D-COLD|D-COLD|RA-REFLOW"}, Rows(form.lvwDefect, 3))
         End Using
     End Sub
 

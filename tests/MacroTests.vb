@@ -87,12 +87,21 @@ Public Class MacroTests
                              d.txtDefectRemark.Text = "edited"
                              d.cmdUpdateMacro.PerformClick()
                              Assert.Equal("edited", Saved()(1).@Remark)
+                             ' An edit keeps a macro in its place; a macro added while another is shown is shown next.
+                             Pick(d, 0)
+                             Fill(d, "DefaultMacro1", Keys.F4)
+                             d.cmdUpdateMacro.PerformClick()
+                             d.cmdAddMacro.PerformClick()
+                             Fill(d, "Hot R2", Keys.F5)
+                             d.cmdUpdateMacro.PerformClick()
+                             Assert.Equal({"DefaultMacro1", "Cold R1", "Hot R2"}, Saved().Select(Function(x) x.@MacroName))
+                             Assert.Equal("Hot R2", d.txtMacroName.Text)
                              Host.Confirm(DialogResult.Yes)
                              d.cmdDeleteMacro.PerformClick()
-                             Assert.Equal({"DefaultMacro1"}, Saved().Select(Function(x) x.@MacroName))
-                             Assert.Equal({"DefaultMacro1"}, Overview(d))
+                             Assert.Equal({"DefaultMacro1", "Cold R1"}, Saved().Select(Function(x) x.@MacroName))
+                             Assert.Equal({"DefaultMacro1", "Cold R1"}, Overview(d))
                          End Sub)
-            Assert.Equal({"ERROR Macro added.", "ERROR Macro saved.", "ERROR Macro deleted."}, host.ErrorLines)
+            Assert.Equal({"ERROR Macro added.", "ERROR Macro saved.", "ERROR Macro saved.", "ERROR Macro added.", "ERROR Macro deleted."}, host.ErrorLines)
         End Using
     End Sub
 
