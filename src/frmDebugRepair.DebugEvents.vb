@@ -11,7 +11,7 @@ Partial Public Class frmDebugRepair
     Inherits BaseForm.frmSubformBase
 
     Private Sub cmdAddDefect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddDefect.Click
-        Dim NewDefCollection, OldDefectCollection As New Collection, NewFailure1 As New NewFailure
+        Dim MeasurementDetailCollection, NewFailureCollection As New Collection, NewFailure1 As New NewFailure
 
         Try
             Dim i As Integer
@@ -138,7 +138,7 @@ Partial Public Class frmDebugRepair
                                     sStr = lvwTestDetail.Items(i).Text
                                     ' The key is "code~remark", which is the same shape
                                     ' cmdAdd_Click passes to AddNewFailure.
-                                    OldDefectCollection.Add(sStr & "~" & lvwTestDetail.Items(i).SubItems(1).Text)
+                                    NewFailureCollection.Add(sStr & "~" & lvwTestDetail.Items(i).SubItems(1).Text)
                                 End If
 
                             Else
@@ -147,17 +147,17 @@ Partial Public Class frmDebugRepair
                                 lvwTestDetail.Items(i).ForeColor = Color.DarkRed
                                 m_NewFailure = True
                                 sStr = lvwTestDetail.Items(i).Text
-                                OldDefectCollection.Add(sStr & "~" & lvwTestDetail.Items(i).SubItems(1).Text)
+                                NewFailureCollection.Add(sStr & "~" & lvwTestDetail.Items(i).SubItems(1).Text)
                             End If
                             Call PopulateDebugInfor(m_SelectedFailure, Nothing, sStr)
                             lvwTestDetail.Items(i).BackColor = Color.AliceBlue
                             lvwTestDetail.Items(i).Checked = False
                             ' For a new-failure row, m_SelectedFailure is Nothing here, so the
                             ' collection can hold Nothing entries alongside failure objects.
-                            NewDefCollection.Add(m_SelectedFailure)
+                            MeasurementDetailCollection.Add(m_SelectedFailure)
                         End If
                     Next
-                    Call ColDebugRepairInfor(Nothing, Nothing, NewDefCollection, OldDefectCollection)
+                    Call ColDebugRepairInfor(Nothing, Nothing, MeasurementDetailCollection, NewFailureCollection)
                     cmdComplete.Enabled = True
                     cboPart.Text = ""
                     txtPartDesc.Text = ""

@@ -487,16 +487,16 @@ Partial Public Class frmDebugRepair
     ''' its ReworkAction.
     ''' </summary>
     Private Sub BuildReworkTreeView(ByVal ParentNode As TreeNode, ByVal ReworkActionStruc As ReworkActionStructure)
-        Dim sa As TreeNode
-        Dim RO As ReworkActionStructure
+        Dim Node As TreeNode
+        Dim StrucChild As ReworkActionStructure
 
         Try
-            For Each RO In ReworkActionStruc.GetChildren
-                sa = ParentNode.Nodes.Add(RO.ReworkAction.ReworkActionCode & " [" & RO.ReworkAction.Description & "]")
-                sa.Tag = RO.ReworkAction
-                sa.ImageIndex = 3
-                sa.SelectedImageIndex = 4
-                Call BuildReworkTreeView(sa, RO)
+            For Each StrucChild In ReworkActionStruc.GetChildren
+                Node = ParentNode.Nodes.Add(StrucChild.ReworkAction.ReworkActionCode & " [" & StrucChild.ReworkAction.Description & "]")
+                Node.Tag = StrucChild.ReworkAction
+                Node.ImageIndex = 3
+                Node.SelectedImageIndex = 4
+                Call BuildReworkTreeView(Node, StrucChild)
             Next
         Catch ex As FFException
             m_oErrForm.RaiseError(ex, "", "")

@@ -102,7 +102,7 @@ Module modVariables
     ''' <remarks>2007-2-14</remarks>
     Public Sub AutoCompleteCombo_KeyUp(ByVal cbo As Object, ByVal e As KeyEventArgs)
 
-        Dim cp As Integer, idx As Object, S1 As String, s2 As String, S3 As String
+        Dim FoundIndex As Integer, FoundItem As Object, RestText As String, FoundText As String, TypedText As String
         Try
             ' The result goes back into an Object, so later members are resolved at run time. A
             ' control other than a ComboBox fails here and the message is shown.
@@ -116,22 +116,22 @@ Module modVariables
                 Case Else
             End Select
 
-            S3 = cbo.Text
+            TypedText = cbo.Text
 
             ' FindString matches the typed text as a prefix of an item and returns -1 when nothing
             ' matches.
-            cp = cbo.FindString(S3)
+            FoundIndex = cbo.FindString(TypedText)
 
-            If cp >= 0 Then
-                idx = cbo.Items(cp)
-                s2 = cbo.GetItemText(idx)
+            If FoundIndex >= 0 Then
+                FoundItem = cbo.Items(FoundIndex)
+                FoundText = cbo.GetItemText(FoundItem)
                 ' Only the rest of the item is appended, so the typed case is kept. For example,
                 ' typing "ab" with the item "Abcd" gives "abcd".
-                S1 = s2.Substring(S3.Length)
-                cbo.Text = S3 & S1
+                RestText = FoundText.Substring(TypedText.Length)
+                cbo.Text = TypedText & RestText
                 ' The appended part is selected so that typing on overwrites it.
-                cbo.SelectionStart = S3.Length
-                cbo.SelectionLength = S1.Length
+                cbo.SelectionStart = TypedText.Length
+                cbo.SelectionLength = RestText.Length
             End If
 
 
