@@ -22,7 +22,7 @@ Partial Public Class frmDebugRepair
                 ' The typed part must match a list entry, ignoring case. Free text that matches no
                 ' entry is rejected and the fields are cleared.
                 For i = 0 To cboPart.Items.Count - 1 'this part can not be seleted
-                    If cboPart.Items(i).ToString.ToUpper = cboPart.Text.ToString.ToUpper Then
+                    If cboPart.Items(i).ToString.ToUpper = cboPart.Text.ToUpper Then
                         bPartFound = True
                         Exit For
                     End If

@@ -49,7 +49,7 @@ Partial Public Class frmDebugRepair
                     iUpperBound = oXmlNde.Attributes.Count - 1
                     For iCtr = 0 To iUpperBound
                         ''load the values of the xml node attribute to a class object
-                        sAtrribute = Trim(oXmlNde.Attributes.Item(CInt(iCtr)).Name.ToString)
+                        sAtrribute = Trim(oXmlNde.Attributes.Item(CInt(iCtr)).Name)
                         ' Attribute names are compared case-sensitively. Unknown attributes are
                         ' ignored, and a missing attribute leaves that property at its default.
                         If sAtrribute = "ConnectionIP" Then

@@ -374,8 +374,8 @@ Partial Public Class frmDebugRepair
             If Me.cboPart.Text <> "" Then
                 Dim OldPart As Part = cboPart.ItemData(Me.cboPart.SelectedIndex)
                 If Me.cboDefectLoc.Text <> "" Then frmPSAssembly.OldRefDesignator = Me.cboDefectLoc.Text
-                frmPSAssembly.CurrentUnit = CType(Me.Unit, FlexFlow.Unit)
-                frmPSAssembly.OldPart = CType(OldPart, FlexFlow.Part)
+                frmPSAssembly.CurrentUnit = Me.Unit
+                frmPSAssembly.OldPart = OldPart
                 frmPSAssembly.ReplaceOneComponent = True
                 ' The shared trace component object goes to the dialog so the critical-component
                 ' data lands on the same instance.

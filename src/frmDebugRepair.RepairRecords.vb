@@ -184,10 +184,8 @@ Partial Public Class frmDebugRepair
         Dim newIndex As Integer
 
         Dim mNewFailureForm As NewFailure
-        Dim EnsureDebugInfo As DebugInfo
         Dim Defect As Defect
         Dim NewFailure As Failure
-        Dim MeasureFailure As MeasurementDetail
         Dim Part As Part
         Dim ReworkAction As ReworkAction
 
@@ -206,20 +204,18 @@ Partial Public Class frmDebugRepair
 
             mNewFailureForm = New NewFailure
             ReworkDetail = New RepairBuilder.Rework
-            MeasureFailure = MeasureFail
 
             ReworkAction = txtRepairAction.Tag
             Defect = txtDefect.Tag
             Part = cboPart.ItemData(cboPart.SelectedIndex)
-            EnsureDebugInfo = DefectInfor
 
             If Not ReworkAction Is Nothing Then
                 ReworkDetail.AddReworkAction(ReworkAction, txtDefectRemark.Text)
             End If
 
             If colMeasurementDetail Is Nothing Then
-                If Not MeasureFailure Is Nothing Then
-                    ReworkDetail.AddFailedMeasurement(MeasureFailure)
+                If Not MeasureFail Is Nothing Then
+                    ReworkDetail.AddFailedMeasurement(MeasureFail)
                 End If
             Else
                 ' Collection is 1-based, so the loop runs 1 to Count. Empty slots are skipped.
@@ -248,15 +244,15 @@ Partial Public Class frmDebugRepair
 
             End If
 
-            ReworkDetail.DebugInfo = EnsureDebugInfo
+            ReworkDetail.DebugInfo = DefectInfor
             ReworkDetail.Defect = Defect
 
             ReworkDetail.Part = Part
             ReworkDetail.Location = cboDefectLoc.Text
             ' Remark precedence: a supplied DebugInfo's comment wins over the remark text box. The
             ' text box still goes to the rework action above.
-            If Not EnsureDebugInfo Is Nothing Then
-                ReworkDetail.Remark = EnsureDebugInfo.Comment
+            If Not DefectInfor Is Nothing Then
+                ReworkDetail.Remark = DefectInfor.Comment
             Else
                 ReworkDetail.Remark = txtDefectRemark.Text
             End If

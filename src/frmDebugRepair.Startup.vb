@@ -279,8 +279,8 @@ Partial Public Class frmDebugRepair
 
         Try
 
-            m_AML = UCase(Task.GetSetting("AML").ToString)
-            m_CriticalComp = UCase(Task.GetSetting("CRITICALCOMP").ToString)
+            m_AML = UCase(Task.GetSetting("AML"))
+            m_CriticalComp = UCase(Task.GetSetting("CRITICALCOMP"))
 
             'Read setting if not exist set as FALSE
             m_MustDebugAll = IIf(UCase(Task.GetSetting("MUSTDEBUGALL")) = "", "FALSE", UCase(Task.GetSetting("MUSTDEBUGALL")))

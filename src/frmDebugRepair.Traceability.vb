@@ -395,12 +395,8 @@ Namespace Repair
         End Function
 
         Private Function InsertComponent() As Boolean
-            Dim LocationTemp As String
             Dim PartTemp As String = ReplaceInfo.NewPart.ID
-            Dim PositionTemp As String
-            LocationTemp = cboDefectLoc.Text
-            PositionTemp = ReplaceInfo.Position
-            PartDT.Rows.Add(New Object() {PartTemp, PositionTemp, LocationTemp, "Inserted"})
+            PartDT.Rows.Add(New Object() {PartTemp, ReplaceInfo.Position, cboDefectLoc.Text, "Inserted"})
         End Function
 
         Private Function CheckComponent() As Boolean

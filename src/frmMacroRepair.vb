@@ -200,10 +200,10 @@ Public Class frmMacroRepair
     Private Sub BuildOverviewTreeView(ByVal ParentNode As TreeNode, ByVal RepairSetting As clsMacroRepair)
         Try
             Dim ChildNode As System.Windows.Forms.TreeNode
-            ChildNode = CType(ParentNode.Nodes.Add(RepairSetting.ShortCut), TreeNode)
+            ChildNode = ParentNode.Nodes.Add(RepairSetting.ShortCut)
             ChildNode.ImageIndex = 0
             ChildNode.SelectedImageIndex = 1
-            ChildNode = CType(ParentNode.Nodes.Add(RepairSetting.Remark), TreeNode)
+            ChildNode = ParentNode.Nodes.Add(RepairSetting.Remark)
             ChildNode.ImageIndex = 0
             ChildNode.SelectedImageIndex = 1
         Catch myFFEx As FFSystem.FFException
@@ -296,7 +296,7 @@ Public Class frmMacroRepair
             ' the saved id.
             If IsLeafNode Then
                 m_ReworkAction = CType(e.Node.Tag, FlexFlow.ReworkAction)
-                txtRepairAction.Tag = CType(m_ReworkAction, FlexFlow.ReworkAction)
+                txtRepairAction.Tag = m_ReworkAction
                 txtReworkDesc.Text = m_ReworkAction.Description
                 txtRepairAction.Text = m_ReworkAction.ReworkActionCode
             Else
@@ -329,9 +329,7 @@ Public Class frmMacroRepair
             Dim Idx As Integer
 
             For Idx = 0 To RefDesArr.Count - 1
-                Dim strLocation As String
-                strLocation = CStr(RefDesArr(Idx))
-                cboDefectLoc.Items.Add(strLocation)
+                cboDefectLoc.Items.Add(CStr(RefDesArr(Idx)))
             Next
         Catch myFFEx As FFSystem.FFException
             m_oErrForm.RaiseError(myFFEx, "", "")
@@ -744,13 +742,13 @@ Public Class frmMacroRepair
                 If ChildDefect.Defect.ID = DefectID Then
                     txtDefect.Text = ChildDefect.Defect.DefectCode
                     txtDesc.Text = ChildDefect.Defect.Description
-                    txtDefect.Tag = CType(ChildDefect.Defect, FlexFlow.Defect)
+                    txtDefect.Tag = ChildDefect.Defect
                 Else
                     For Each childDefect02 In ChildDefect.GetChildren()
                         If childDefect02.Defect.ID = DefectID Then
                             txtDefect.Text = childDefect02.Defect.DefectCode
                             txtDesc.Text = childDefect02.Defect.Description
-                            txtDefect.Tag = CType(childDefect02.Defect, FlexFlow.Defect)
+                            txtDefect.Tag = childDefect02.Defect
                         End If
                     Next
                 End If
@@ -775,13 +773,13 @@ Public Class frmMacroRepair
                 If ChildRework.ReworkAction.ID = ReworkID Then
                     txtRepairAction.Text = ChildRework.ReworkAction.ReworkActionCode
                     txtReworkDesc.Text = ChildRework.ReworkAction.Description
-                    txtRepairAction.Tag = CType(ChildRework.ReworkAction, FlexFlow.ReworkAction)
+                    txtRepairAction.Tag = ChildRework.ReworkAction
                 Else
                     For Each ChildRework02 In ChildRework.GetChildren()
                         If ChildRework02.ReworkAction.ID = ReworkID Then
                             txtRepairAction.Text = ChildRework02.ReworkAction.ReworkActionCode
                             txtReworkDesc.Text = ChildRework02.ReworkAction.Description
-                            txtRepairAction.Tag = CType(ChildRework02.ReworkAction, FlexFlow.ReworkAction)
+                            txtRepairAction.Tag = ChildRework02.ReworkAction
                         End If
                     Next
                 End If
@@ -835,7 +833,7 @@ Public Class frmMacroRepair
                 m_Defect = CType(e.Node.Tag, FlexFlow.Defect)
                 txtDefect.Text = m_Defect.DefectCode
                 txtDesc.Text = m_Defect.Description
-                txtDefect.Tag = CType(m_Defect, FlexFlow.Defect)
+                txtDefect.Tag = m_Defect
             Else
                 txtDefect.Text = ""
                 txtDesc.Text = ""

@@ -146,13 +146,11 @@ Module modVariables
     ''' <param name="cbo">TRC_ComboBox control.</param>
     ''' <remarks>2007-2-14</remarks>
     Public Sub AutoCompleteCombo_Leave(ByVal cbo As Object, ByVal e As EventArgs)
-        Dim oSelectedIndex As Integer
         Try
             cbo = CType(cbo, ComboBox)
             ' This is an exact match that ignores case. When nothing matches it returns -1, and
             ' setting SelectedIndex to -1 clears the selection.
-            oSelectedIndex = cbo.FindStringExact(cbo.Text)
-            cbo.SelectedIndex = oSelectedIndex
+            cbo.SelectedIndex = cbo.FindStringExact(cbo.Text)
 
         Catch ex As Exception
             MsgBox(ex.Message)
