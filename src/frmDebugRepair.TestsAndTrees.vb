@@ -393,8 +393,8 @@ Label1:
                 ' 1000034.
                 If Not Me.lvwTestDetail.SelectedItems.Count = 0 AndAlso (Me.lvwTestDetail.SelectedItems(0).Tag Is Nothing) Then
                     msg = MsgBox(ConfigurationMgr.GetMessageFromCode(1000025) & vbNewLine & vbNewLine & Me.lvwTestDetail.SelectedItems(0).Text, MsgBoxStyle.OkCancel, ConfigurationMgr.GetMessageFromCode(1000026))
-                    ' 1 is MsgBoxResult.Ok. Cancel leaves the row in place.
-                    If msg = 1 Then
+                    ' Cancel leaves the row in place.
+                    If msg = vbOK Then
                         ' The row is removed from the list view only.
                         Me.lvwTestDetail.Items.RemoveAt(Me.lvwTestDetail.SelectedItems(0).Index)
                         Me.cmdRemoveFailure.Enabled = False

@@ -173,20 +173,20 @@ Public Class frmStaging
     End Sub
 
     Private Sub cboReasonCode_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboReasonCode.KeyPress
-        ' Enter (character 13) moves focus from reason to comments to outgoing state to Complete.
-        If Asc(e.KeyChar) = 13 Then
+        ' Enter moves focus from reason to comments to outgoing state to Complete.
+        If Asc(e.KeyChar) = Keys.Enter Then
             Call txtComments.Focus()
         End If
     End Sub
 
     Private Sub txtComments_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtComments.KeyPress
-        If Asc(e.KeyChar) = 13 Then
+        If Asc(e.KeyChar) = Keys.Enter Then
             Call Me.cboOutgoingUnitState.Focus()
         End If
     End Sub
 
     Private Sub cboOutgoingUnitState_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboOutgoingUnitState.KeyPress
-        If Asc(e.KeyChar) = 13 Then
+        If Asc(e.KeyChar) = Keys.Enter Then
             Call Me.btnComplete.Focus()
         End If
     End Sub
