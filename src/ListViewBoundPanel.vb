@@ -51,7 +51,7 @@ Partial Public Class ListViewBoundPanel
             Me.Visible = True
         End If
         ' Left is the sum of the earlier column widths, and the loop leaves i equal to
-        ' CollumnNumber. Widths 50, 80, 60 with column 2 give Left 130 and Width 60.
+        ' CollumnNumber.
         For i = 0 To _CollumnNumber - 1
             CollumnsWidth = CollumnsWidth + Owner.Columns(i).Width
         Next

@@ -140,11 +140,9 @@ Public Class clsMacroRepair
     'object type is a boolean
     Friend Property Shift() As Boolean
         Get
-            ' Any non-zero value reads as True, so both -1 and 1 count as set.
             Return m_Shift <> 0
         End Get
         Set(ByVal Value As Boolean)
-            ' CInt(True) is -1 in Visual Basic, so a set flag is stored as -1, not 1.
             m_Shift = CInt(Value)
         End Set
     End Property

@@ -416,8 +416,6 @@ Partial Public Class frmDebugRepair
                         End If
                         For i = 0 To lvwTestDetail.Items.Count - 1
                             If lvwTestDetail.Items(i).Checked = True Then
-                                ' sFailure starts as Nothing, which compares equal to "". Checked
-                                ' rows A and B give "A, B".
                                 If sFailure = "" Then
                                     sFailure = lvwTestDetail.Items(i).Text
                                 Else

@@ -61,15 +61,8 @@ Partial Public Class frmDebugRepair
                         ElseIf sAtrribute = "ShortCut" Then
                             oMacroSetting.ShortCut = Trim(oXmlNde.Attributes.Item(CInt(iCtr)).Value)
                         ElseIf sAtrribute = "KeyCode" Then
-                            ' Val takes the leading numeric part and stops at the first other
-                            ' character, so "12abc" gives 12 and "abc" gives 0. CInt rounds half
-                            ' to even, so "2.5" gives 2. A value outside Int32 throws and is
-                            ' reported by the general catch.
                             oMacroSetting.KeyCode = CInt(Val(oXmlNde.Attributes.Item(CInt(iCtr)).Value))
                         ElseIf sAtrribute = "Shift" Then
-                            ' CBool(Val(...)) makes any non-zero leading number True, so "1" or
-                            ' "-1" gives True, while "0", an empty value or text such as "True"
-                            ' gives False because Val reads no digits from it.
                             oMacroSetting.Shift = CBool(Val(oXmlNde.Attributes.Item(CInt(iCtr)).Value))
                         ElseIf sAtrribute = "Alt" Then
                             oMacroSetting.Alt = CBool(Val(oXmlNde.Attributes.Item(CInt(iCtr)).Value))
@@ -180,13 +173,10 @@ Partial Public Class frmDebugRepair
         oFrmMacroSetting.m_FILTER_RA_LOOKUP_PART = m_FILTER_RA_LOOKUP_PART
         oFrmMacroSetting.m_FILTER_RA_LOOKUP_PFAMILY = m_FILTER_RA_LOOKUP_PFAMILY
 
-        ' UCase makes this case-insensitive, so "false" also hides the BOM controls. Any other
-        ' value leaves the dialog's layout unchanged.
         If UCase(m_BomBased) = "FALSE" Then
             oFrmMacroSetting.RbRefDesignator.Visible = False
             oFrmMacroSetting.RbPartNumber.Visible = False
             oFrmMacroSetting.cboDefectLoc.DropDownStyle = System.Windows.Forms.ComboBoxStyle.Simple
-            ' m_DefectBasedOn must not be Nothing here, because ToUpper is called on it.
             If m_DefectBasedOn.ToUpper() = "LOCATION" Then
                 oFrmMacroSetting.cboPart.Visible = False
                 oFrmMacroSetting.txtPartDesc.Visible = False
@@ -254,7 +244,6 @@ Partial Public Class frmDebugRepair
         'Removes current failure to the Defects list.
         Protected Friend Sub RemoveNewFailure(ByVal key As Object)
             Try
-                ' Removing a key that is not present does nothing.
                 If m_NewFailureHT.ContainsKey(key) = True Then
                     m_NewFailureHT.Remove(key)
                 End If

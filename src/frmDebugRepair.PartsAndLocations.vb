@@ -13,8 +13,6 @@ Partial Public Class frmDebugRepair
 
     Private Sub DisplayTestInfor()
         Try
-            ' Only the exact upper-case "TRUE" turns on separate debug and repair modes; "true"
-            ' falls through to the combined mode below.
             If m_SEPARATE_DEBUGANDREPAIR = "TRUE" Then
                 If m_DEBUGORREPAIR = "DEBUGONLY" Then    ''DebugONLY
                     ' In debug-only mode a unit with no failed measurements cannot be debugged

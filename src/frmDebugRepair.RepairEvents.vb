@@ -403,7 +403,6 @@ Partial Public Class frmDebugRepair
             CType(m_Deassm, Form).StartPosition = FormStartPosition.CenterScreen
             CType(m_Deassm, Form).TopMost = True
             CType(m_Deassm, Form).FormBorderStyle = FormBorderStyle.FixedToolWindow
-            ' ShowDialog blocks until the disassembly form closes.
             CType(m_Deassm, Form).ShowDialog()
         Catch fExcept As FFSystem.FFException
             m_oErrForm.RaiseError(fExcept, "", "")

@@ -218,7 +218,6 @@ Partial Public Class frmDebugRepair
                     ReworkDetail.AddFailedMeasurement(MeasureFail)
                 End If
             Else
-                ' Collection is 1-based, so the loop runs 1 to Count. Empty slots are skipped.
                 For RepairIndex = 1 To colMeasurementDetail.Count
                     If Not colMeasurementDetail(RepairIndex) Is Nothing Then
                         ReworkDetail.AddFailedMeasurement(colMeasurementDetail(RepairIndex))

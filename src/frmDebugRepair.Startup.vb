@@ -267,9 +267,6 @@ Partial Public Class frmDebugRepair
         End Try
     End Sub
 
-    ''' <summary>
-    ''' Asc uses the system ANSI code page, not the Unicode value that AscW would return.
-    ''' </summary>
     Public Function KeyAscii(ByVal UserKeyArgument As System.Windows.Forms.KeyPressEventArgs) As Short
         Return CShort(Asc(UserKeyArgument.KeyChar))
     End Function

@@ -267,8 +267,7 @@ Label1:
             End Try
         End Sub
         ''' <summary>
-        ''' No declared return type, so this returns Object. On error it returns Nothing after the
-        ''' message is raised.
+        ''' On error it returns Nothing after the message is raised.
         ''' </summary>
         Private Function GetPartByLocation(ByVal DefectLoc As String)
             Try

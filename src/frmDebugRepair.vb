@@ -9,69 +9,32 @@ Namespace Repair
 Partial Public Class frmDebugRepair
     Inherits BaseForm.frmSubformBase
 
-    ''' <summary>
-    ''' Shared, so every instance of this form uses the same table, and entries stay after a form
-    ''' closes until code removes them. Hashtable.Add throws on a duplicate key, but assigning
-    ''' through the indexer overwrites the old entry.
-    ''' </summary>
     Private Shared m_NewFailureHT As New Hashtable
-    ''' <summary>
-    ''' Also Shared, so it has the same lifetime and duplicate-key rules as m_NewFailureHT.
-    ''' </summary>
     Private Shared m_NewFailureDescHT As New Hashtable
-    ''' <summary>
-    ''' Shared, so assigning this from one instance changes the error form that all other instances
-    ''' see.
-    ''' </summary>
     Private Shared m_oErrForm As FlexFlow.ffInterfaces.IFFErrorMessageForm = ErrorMessage_Form.ErrorMessageFormLoader.GetErrorMessageForm()
     Private m_SelectedTest As FlexFlow.TestDisplayInfo
     Private m_SelectedFailure As FlexFlow.MeasurementDetail
     Private m_Part As FlexFlow.Part
     Private m_Defect As FlexFlow.Defect
-    ''' <summary>
-    ''' In VB.NET the As clause covers both names, so m_AllowAddFailure is a String too, and any
-    ''' test on it compares text.
-    ''' </summary>
     Private m_AllowAddFailure, m_BomBased As String
     Private m_Failure As FlexFlow.Failure
     Private m_ReworkAction As FlexFlow.ReworkAction
     Private m_DebugInfor As FlexFlow.DebugInfo
     Private m_RepairBuilder As FlexFlow.RepairBuilder
-    ''' <summary>
-    ''' Held as text, so sorting or comparing on it goes by characters, not by time, unless it is
-    ''' parsed first.
-    ''' </summary>
     Private m_EnterTime As String
     Private m_NewFailure As Boolean
     Private m_SelectedNewFailure As FlexFlow.Failure
     Private m_NewFailureIndex As Integer
-    ''' <summary>
-    ''' Without type arguments, this resolves to the Visual Basic Collection, not
-    ''' ObjectModel.Collection(Of T), so items are indexed from 1.
-    ''' </summary>
     Private m_SelectedFailureCol As Collection
     Private m_SelectedDefectCol As Collection
     Private m_RepairHistoryCol As FlexFlow.RepairCollection
     Private m_AllRepairHistoryCol As FlexFlow.RepairCollection
     Private m_RepairHistory As FlexFlow.Repair
     Private m_AllRepairHistory As FlexFlow.Repair
-    ''' <summary>
-    ''' Same Visual Basic Collection as above, indexed from 1.
-    ''' </summary>
     Private m_DebuggedFailureCol As Collection
-    ''' <summary>
-    ''' Per instance, unlike the Shared tables above. It is declared without New, so it stays
-    ''' Nothing until code assigns a table, and any earlier use throws NullReferenceException.
-    ''' </summary>
     Private m_RepairedTestHT As Hashtable
-    ''' <summary>
-    ''' All three names are String under the single As clause.
-    ''' </summary>
     Private m_FilterLookUp, m_AllowReRepair, m_UpdateDebug As String
     Private m_RepairLastTest As String
-    ''' <summary>
-    ''' Declared without New, so it stays Nothing until a table is assigned.
-    ''' </summary>
     Private m_ReworkHT As Hashtable
     Private m_RepairInforHTIndex As Integer
     Private m_AddFailure As String
@@ -79,9 +42,6 @@ Partial Public Class frmDebugRepair
     Private m_MTfilter As String
     Private m_RepairLimit As String
 
-    ''' <summary>
-    ''' Starts False until code sets it.
-    ''' </summary>
     Private booAddFailTest As Boolean
 
     Private m_MustDebugAll As String
@@ -98,32 +58,15 @@ Partial Public Class frmDebugRepair
     Private m_RepairFilterLookUp_PartFamily As String
     Private m_DefectBasedOn As String
     Private m_SEPARATE_DEBUGANDREPAIR As String
-    ''' <summary>
-    ''' WithEvents, so any Handles clause for this control attaches when the field is assigned and
-    ''' detaches when the field is replaced or set to Nothing.
-    ''' </summary>
     Friend WithEvents txtReworkDesc As System.Windows.Forms.TextBox
     Private m_DEBUGORREPAIR As String
-    ''' <summary>
-    ''' WithEvents, like txtReworkDesc: any Handles clause follows whatever control the field holds.
-    ''' </summary>
     Friend WithEvents RbRefDesignator As System.Windows.Forms.RadioButton
     Friend WithEvents RbPartNumber As System.Windows.Forms.RadioButton
-    ''' <summary>
-    ''' An ArrayList stores Object. With Option Strict Off, items are late-bound when used, so a
-    ''' wrong element type fails only at run time.
-    ''' </summary>
     Private RefDesArr As System.Collections.ArrayList
-    ''' <summary>
-    ''' Same untyped storage as RefDesArr.
-    ''' </summary>
     Private PartArr As New System.Collections.ArrayList
     Private m_AlternatePart As String
     Private m_UnitComponentChanged As String
     Private ReplaceInfo As DeAssembly.ReplaceInfo
-    ''' <summary>
-    ''' Stays Nothing until a table is assigned.
-    ''' </summary>
     Private AssembledPartDT As DataTable
 
     Private m_FILTER_RA_LOOKUP As String
@@ -136,17 +79,8 @@ Partial Public Class frmDebugRepair
     Private frmDR_clsTraceComponent As DeAssembly.clsTraceComponent
     Private m_MUAttribute As TRC_Input.MUAttribute
 
-    ''' <summary>
-    ''' Stays Nothing until a table is assigned.
-    ''' </summary>
     Private PartDT As DataTable
-    ''' <summary>
-    ''' WithEvents, so Handles clauses attach to whatever button this field holds.
-    ''' </summary>
     Friend WithEvents cmdMacroSetting As System.Windows.Forms.Button
-    ''' <summary>
-    ''' Starts False until code sets it.
-    ''' </summary>
     Private ClickCmdScrap As Boolean
     Private m_ConnectionIP As String
     Private m_ConnectionDB As String
@@ -165,9 +99,6 @@ Partial Public Class frmDebugRepair
     Private m_Control As Boolean
 
     Private m_Alt As Boolean
-    ''' <summary>
-    ''' Declared without New, so it stays Nothing until assigned.
-    ''' </summary>
     Private m_RepairSettingCols As clsMacroRepairCollection
     Private m_AllowMacroRepair As Boolean
 

@@ -537,7 +537,7 @@ Public Class frmMacroRepair
                     Macro = New clsMacroRepair
                     ' Attributes are matched by name, so their order in the file does not matter.
                     ' Unknown attributes are ignored, and a missing one leaves that property as
-                    ' the new object has it. Val turns non-numeric text into 0.
+                    ' the new object has it.
                     For j = 0 To anode.Attributes.Count - 1
                         item = Trim(anode.Attributes.Item(j).Name.ToString())
                         If item = "ConnectionIP" Then
@@ -591,7 +591,6 @@ Public Class frmMacroRepair
                 ' empty file leaves the old position in place.
                 m_RepairPosition = 1
             End If
-            ' i starts at 1, so the count is i - 1; three elements leave i = 4 and a total of 3.
             ' When loading throws, this line is skipped and the previous total is kept while the
             ' collection stays empty.
             m_TotalRecord = CInt(i - 1)
@@ -615,8 +614,6 @@ Public Class frmMacroRepair
             m_GetAlt = e.Alt
             m_GetControl = e.Control
             m_GetShift = e.Shift
-            ' KeyCode holds only the key without modifier bits; the modifiers are kept in the
-            ' three flags.
             m_GetKeyCode = e.KeyCode
         Catch myFFEx As FFSystem.FFException
             m_oErrForm.RaiseError(myFFEx, "", "")
@@ -703,7 +700,7 @@ Public Class frmMacroRepair
         If m_RepairPosition = 0 And m_RepairSettingCols.Count > 0 Then
             m_RepairPosition = 1
         End If
-        ' Keeps the position within 1..Count; a position of 5 with 3 entries becomes 3.
+        ' Keeps the position within 1..Count.
         If m_RepairSettingCols.Count < m_RepairPosition Then
             m_RepairPosition = m_RepairSettingCols.Count
         End If

@@ -215,7 +215,7 @@ Public Class frmStaging
 
     ''' <summary>
     ''' As a side effect, this stores the matched status in oUSAssigned. If no description matches,
-    ''' or an error is raised, the function returns 0, the default for Integer.
+    ''' or an error is raised, the function returns 0.
     ''' </summary>
     Private Function GetUnitStatusID(ByVal UnitStatus As String) As Integer
 

@@ -75,8 +75,6 @@ Module modVariables
 
         Try
             For intIdx As Integer = 0 To oCombo.Items.Count - 1
-                ' Compares upper-cased text on both sides, so the match ignores case. A Nothing
-                ' search value throws inside the Try and yields False.
                 If oCombo.Items(intIdx).ToString.ToUpper = ValueToSearch.ToUpper Then
                     Return True
                 End If
@@ -84,7 +82,6 @@ Module modVariables
         Catch ex As Exception
             Return False
         End Try
-        ' Reached when no item matches, including when the list is empty.
         Return False
     End Function
     Public Sub ShiftFocus(ByVal oControl As Control)
@@ -104,8 +101,6 @@ Module modVariables
 
         Dim FoundIndex As Integer, FoundItem As Object, RestText As String, FoundText As String, TypedText As String
         Try
-            ' The result goes back into an Object, so later members are resolved at run time. A
-            ' control other than a ComboBox fails here and the message is shown.
             cbo = CType(cbo, ComboBox)
 
             ' Editing and navigation keys are skipped, so Backspace or Delete do not bring back
@@ -118,15 +113,12 @@ Module modVariables
 
             TypedText = cbo.Text
 
-            ' FindString matches the typed text as a prefix of an item and returns -1 when nothing
-            ' matches.
             FoundIndex = cbo.FindString(TypedText)
 
             If FoundIndex >= 0 Then
                 FoundItem = cbo.Items(FoundIndex)
                 FoundText = cbo.GetItemText(FoundItem)
-                ' Only the rest of the item is appended, so the typed case is kept. For example,
-                ' typing "ab" with the item "Abcd" gives "abcd".
+                ' Only the rest of the item is appended, so the typed case is kept.
                 RestText = FoundText.Substring(TypedText.Length)
                 cbo.Text = TypedText & RestText
                 ' The appended part is selected so that typing on overwrites it.
@@ -148,8 +140,6 @@ Module modVariables
     Public Sub AutoCompleteCombo_Leave(ByVal cbo As Object, ByVal e As EventArgs)
         Try
             cbo = CType(cbo, ComboBox)
-            ' This is an exact match that ignores case. When nothing matches it returns -1, and
-            ' setting SelectedIndex to -1 clears the selection.
             cbo.SelectedIndex = cbo.FindStringExact(cbo.Text)
 
         Catch ex As Exception
